@@ -8,7 +8,7 @@ Partial Public Class Adatlap
     ''' member names are only resolved at run time and a misspelled one fails only when this handler
     ''' runs.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
         Dim oXl As Object
         Dim oBk As Object
         Dim oSheet As Object

@@ -2,11 +2,11 @@ Imports System.IO
 Partial Public Class Adatlap
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Me.Close()
         Form1.Show()
     End Sub
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim filenev As String
         Using OpenFileDialog1 As New OpenFileDialog
             OpenFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyPictures
@@ -51,7 +51,7 @@ Partial Public Class Adatlap
         Me.Refresh()
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
         If File.Exists(Application.StartupPath & "\" & Form1.TextBox46.Text & "\car.jpg") = True Then
             Kill(Application.StartupPath & "\" & Form1.TextBox46.Text & "\car.jpg")
             PictureBox1.Image = My.Resources.nincskep

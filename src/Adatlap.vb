@@ -44,7 +44,7 @@ Partial Public Class Adatlap
     Friend WithEvents TextBox35 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox46 As System.Windows.Forms.TextBox
 
-    Private Sub Adatlap_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Adatlap_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         '' CÍMSOR NÉV BEÁLLÍTÁSA
@@ -204,7 +204,7 @@ Partial Public Class Adatlap
                     Try
                         ' The currency suffix comes from the settings file. " Ft" is used only
                         ' when reading the setting throws, not when it returns an empty string.
-                        Dim kombm3 As String = ReadINI(Application.StartupPath & "\Beallitasok.ini", "CMsettings", "set02")
+                        Dim kombm3 As String = GoogleMap.ReadINI(Application.StartupPath & "\Beallitasok.ini", "CMsettings", "set02")
                         TextBox20.Text = alapadat.Element("KötbiztÖsszeg").Value & " " & kombm3
                     Catch
                         TextBox20.Text = alapadat.Element("KötbiztÖsszeg").Value & " Ft"

@@ -1,7 +1,6 @@
 Imports System.Xml
 Imports System.IO
 Imports System.Data
-Imports Interop.MSXML2
 Imports System.Xml.Linq
 Public Class DataGrid
 

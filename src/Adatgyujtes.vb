@@ -1,0 +1,3 @@
+Public Class Adatgyujtes
+
+End Class

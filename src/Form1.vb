@@ -85,6 +85,7 @@ Public Class Form1
     End Function
 
     Private Function Osszeg(ByVal dv As DataView, ByVal oszlop As String) As Double
+        Osszeg = 0
         If dv Is Nothing Then Return 0
         For Each sor As DataRowView In dv
             Osszeg += CDbl(sor(oszlop))

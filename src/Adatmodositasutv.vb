@@ -29,6 +29,7 @@ Public Class Adatmodositasutv
         Catch
             ' A missing or unreadable file, or a missing column, leaves the grid empty and
             ' disabled.
+            DataGridView4.DataMember = ""
             DataGridView4.DataSource = Nothing
             DataGridView4.Enabled = False
         End Try

@@ -112,6 +112,7 @@ Public Class Adatmodositasuzemanyag
             ' The rogzites attribute becomes a column of its own and is hidden.
             Me.DataGridView1.Columns("rogzites").Visible = False
         Catch
+            Me.DataGridView1.DataMember = ""
             Me.DataGridView1.DataSource = Nothing
             Me.DataGridView1.Enabled = False
         End Try
@@ -277,7 +278,7 @@ Public Class Adatmodositasuzemanyag
             ' Unit price is amount divided by quantity, rounded to one decimal, e.g. 15000 / 37.5
             ' = 400 and 10000 / 30 = 333.3. A quantity of 0 passes IsNumeric and gives an infinite
             ' Double here, not an exception.
-            node2t.ChildNodes(5).InnerText = Math.Round(Val(Me.TextBox3.Text) / Val(Me.TextBox2.Text), 1)
+            node2t.ChildNodes(5).InnerText = Math.Round(CDbl(Me.TextBox3.Text) / CDbl(Me.TextBox2.Text), 1)
 
             ' The attribute fills the selection list and the element is used for lookup, so both
             ' get the current time.

@@ -256,10 +256,10 @@ Partial Public Class Adatlap
         End Using
         GoTo L1
 L0:
-        ' This drops the runtime-callable wrappers for the workbook and sheet so Excel can free
-        ' them.
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(oBk)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(oSheet)
+        ' For COM objects this drops the runtime-callable wrappers for the workbook and sheet so
+        ' Excel can free them; other objects have none to release.
+        If System.Runtime.InteropServices.Marshal.IsComObject(oBk) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oBk)
+        If System.Runtime.InteropServices.Marshal.IsComObject(oSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oSheet)
         oBk = Nothing
         oSheet = Nothing
         ' Each oSheet.range call above creates its own Range wrapper that is never released one by

@@ -26,7 +26,7 @@ Partial Public Class Adatlap
         ' The photo is always stored as car.jpg in the folder named by Form1.TextBox46, replacing
         ' any earlier one.
         File.Copy(filenev, Application.StartupPath & "\" & Form1.TextBox46.Text & "\car.jpg", True)
-        Dim bitmap1 As New Bitmap(Application.StartupPath & "\" & Form1.TextBox46.Text & "\car.jpg")
+        Dim bitmap1 As New Bitmap(Path.Combine(Application.StartupPath, Form1.TextBox46.Text, "car.jpg"))
         Dim width As Integer = 320
         Dim height As Integer = 240
         Dim bitmap2 As New Bitmap(width, height)
@@ -41,7 +41,7 @@ Partial Public Class Adatlap
         ' The source bitmap holds car.jpg open, so it must be released before the resized image is
         ' saved over that path.
         bitmap1.Dispose()
-        bitmap2.Save(Application.StartupPath & "\" & Form1.TextBox46.Text & "\car.jpg", Imaging.ImageFormat.Jpeg)
+        bitmap2.Save(Path.Combine(Application.StartupPath, Form1.TextBox46.Text, "car.jpg"), Imaging.ImageFormat.Jpeg)
         bitmap2.Dispose()
         ' Reading through a stream that is then closed leaves car.jpg unlocked, so Button4 can
         ' delete it later.

@@ -1,0 +1,50 @@
+Imports CarMonitor.My
+
+<Collection("Ui")>
+Public Class UpdaterTests
+    Private Shared ReadOnly Fajlok As String = Path.Combine(Seged.Tarolo, "stubs", "server", "files")
+
+    Private Shared Function Frissito() As CarMonitor.Updater
+        Seged.Fo().FrissitesToolStripMenuItem.PerformClick()
+        Return MyProject.Forms.Updater
+    End Function
+
+    <Fact>
+    Public Sub A_frissito_az_uj_verziot_mutatja_es_letolti()
+        Seged.Futtat(Sub()
+                         Seged.Adatok()
+                         Using New Kiszolgalo()
+                             Dim ablak = Frissito()
+                             Assert.Equal(File.ReadAllText(Path.Combine(Fajlok, "www.update-host.example", "update", "ver.upd")), ablak.TextBox2.Text)
+                             Assert.Equal("Frissítésre van szükség!", ablak.TextBox4.Text)
+                             Assert.Equal(File.ReadAllText(Path.Combine(Fajlok, "www.update-host.example", "update", "vertort.upd")), ablak.RichTextBox1.Text)
+
+                             Dim cel As String = Path.Combine(Seged.Mappa, "telepito.zip")
+                             File.Delete(cel)
+                             Seged.Uzenetek.Clear()
+                             Seged.Fajlnev = cel
+                             ablak.btnDownload.PerformClick()
+                             Dim hatarido As Date = Date.Now.AddSeconds(20)
+                             Do Until Seged.Uzenetek.Count > 0 OrElse Date.Now > hatarido
+                                 Application.DoEvents()
+                                 Threading.Thread.Sleep(20)
+                             Loop
+                             Assert.Equal({"Letöltés kész!"}, Seged.Uzenetek)
+                             Assert.Equal(File.ReadAllBytes(Path.Combine(Fajlok, "update-host.example", "request.php_2")), File.ReadAllBytes(cel))
+                         End Using
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Elerhetetlen_szervernel_uzen_es_bezarul()
+        Seged.Futtat(Sub()
+                         Seged.Adatok()
+                         Using New Kiszolgalo(fut:=False)
+                             Seged.Uzenetek.Clear()
+                             Dim ablak = Frissito()
+                             Assert.Equal({"A szerver nem elérhető vagy nincs internet kapcsolat!"}, Seged.Uzenetek)
+                             Assert.False(ablak.Visible)
+                         End Using
+                     End Sub)
+    End Sub
+End Class

@@ -790,7 +790,7 @@ Public Class Tovabbi_Statisztika
                         ' The four branches pick the larger maximum and the smaller minimum. On
                         ' equal values the Benzin side is taken, which gives the same number.
                         If maxut_benz >= maxut_auto Then
-                            If minut_benz >= minut_auto Then
+                            If minut_benz <= minut_auto Then
                                 Dim UjItem As New ListViewItem
                                 UjItem.Text = "Megtett út"
                                 UjItem.SubItems.Add((maxut_benz - minut_benz) & " km")
@@ -806,7 +806,7 @@ Public Class Tovabbi_Statisztika
                                 UjItem.Group = group
                             End If
                         Else
-                            If minut_benz >= minut_auto Then
+                            If minut_benz <= minut_auto Then
                                 Dim UjItem As New ListViewItem
                                 UjItem.Text = "Megtett út"
                                 UjItem.SubItems.Add((maxut_auto - minut_benz) & " km")

@@ -104,11 +104,11 @@ Public NotInheritable Class Seged
         Next
         Ir("szgk.xml", "<Carmonitor><szgk><frsz>ABC123</frsz></szgk><szgk><frsz>GAS456</frsz></szgk></Carmonitor>")
         Auto("ABC123")
-        Ir("ABC123/tankolas.xml", "<Carmonitor>" & Tankolas("2025.01.05.", 100500, 40, 24000) & Tankolas("2025.02.05.", 101000, 35, 21000, "Nagy Anna") & Tankolas("2026.01.05.", 101500, 45, 27000) & "</Carmonitor>")
-        Ir("ABC123/szerviz.xml", "<Carmonitor><szerviz><datum>2025.03.01.</datum><kmora>100800</kmora><összeg>15000</összeg><leiras>olajcsere</leiras></szerviz></Carmonitor>")
+        Ir("ABC123/tankolas.xml", "<Carmonitor>" & Tankolas("2025. 01. 05.", 100500, 40, 24000) & Tankolas("2025. 02. 05.", 101000, 35, 21000, "Nagy Anna") & Tankolas("2026. 01. 05.", 101500, 45, 27000) & "</Carmonitor>")
+        Ir("ABC123/szerviz.xml", "<Carmonitor><szerviz><datum>2025. 03. 01.</datum><kmora>100800</kmora><összeg>15000</összeg><leiras>olajcsere</leiras></szerviz></Carmonitor>")
         Auto("GAS456", "Autógáz", szij:="Láncos hajtás")
-        Ir("GAS456/tankolas.xml", "<Carmonitor>" & Tankolas("2025.01.05.", 50000, 40, 24000) & Tankolas("2025.02.05.", 50600, 30, 18000) & "</Carmonitor>")
-        Ir("GAS456/gaz.xml", "<Carmonitor>" & Tankolas("2025.01.10.", 50100, 50, 15000) & Tankolas("2025.01.20.", 50500, 40, 12000) & "</Carmonitor>")
+        Ir("GAS456/tankolas.xml", "<Carmonitor>" & Tankolas("2025. 01. 05.", 50000, 40, 24000) & Tankolas("2025. 02. 05.", 50600, 30, 18000) & "</Carmonitor>")
+        Ir("GAS456/gaz.xml", "<Carmonitor>" & Tankolas("2025. 01. 10.", 50100, 50, 15000) & Tankolas("2025. 01. 20.", 50500, 40, 12000) & "</Carmonitor>")
     End Sub
 
     ''' <summary>Új, megjelenített alapértelmezett főablak, amely a fájlokat frissen olvassa be.</summary>

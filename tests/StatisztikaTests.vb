@@ -59,7 +59,7 @@ Public Class StatisztikaTests
                          Seged.Adatok()
                          Seged.Ir("szgk.xml", "<Carmonitor><szgk><frsz>ABC123</frsz></szgk></Carmonitor>")
                          Seged.Auto("ABC123", muszaki:=Date.Today.AddDays(10).ToShortDateString(), olajcsere:="80000", szij:="41000")
-                         Seged.Ir("ABC123/tankolas.xml", "<Carmonitor>" & Seged.Tankolas("2025.01.05.", 100500, 40, 24000) & "</Carmonitor>")
+                         Seged.Ir("ABC123/tankolas.xml", "<Carmonitor>" & Seged.Tankolas("2025. 01. 05.", 100500, 40, 24000) & "</Carmonitor>")
                          Seged.Fo().TovabbiToolStripMenuItem.PerformClick()
                          Dim ts = MyProject.Forms.Tovabbi_Statisztika
                          Dim sorok = Listasorok(ts)

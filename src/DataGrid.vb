@@ -25,6 +25,8 @@ Public Class DataGrid
         While Form1.ComboBox1.SelectedIndex <> Form1.ComboBox1.Items.Count - 1
 
             Form1.ComboBox1.SelectedIndex += 1
+            DataGridView1.DataSource = Nothing
+            DataGridView3.DataSource = Nothing
             ' Autogas records go to DataGridView3 and petrol records to DataGridView1. Both grids
             ' are hidden and only hold the data for the totals below.
             If System.IO.File.Exists(Application.StartupPath & "\" & Form1.ComboBox1.Text & "\" & "gaz.xml") Then
@@ -94,13 +96,13 @@ Public Class DataGrid
                 ' readings to the higher of the two maxima. For example, petrol at 10000–12000 km
                 ' and autogas at 10500–12500 km give 12500 − 10000 = 2500 km.
                 If km1 >= km2 Then
-                    If km1min >= km2min Then
+                    If km1min <= km2min Then
                         DataGridView2.Rows.Add("Megtett út", km1 - km1min & " km")
                     Else
                         DataGridView2.Rows.Add("Megtett út", km1 - km2min & " km")
                     End If
                 Else
-                    If km1min >= km2min Then
+                    If km1min <= km2min Then
                         DataGridView2.Rows.Add("Megtett út", km2 - km1min & " km")
                     Else
                         DataGridView2.Rows.Add("Megtett út", km2 - km2min & " km")

@@ -97,11 +97,11 @@ Public Class Form1Tests
                          Seged.Adatok()
                          Dim fo As CarMonitor.Form1
                          Dim menupontok As String() = {"AdatlapToolStripMenuItem", "TankolasokToolStripMenuItem", "UtvonalakToolStripMenuItem",
-                             "OsszesitoToolStripMenuItem", "TerkepToolStripMenuItem", "GyorsToolStripMenuItem",
+                             "OsszesitoToolStripMenuItem", "TerkepToolStripMenuItem", "GrafikonToolStripMenuItem", "GyorsToolStripMenuItem",
                              "GyorshajtasToolStripMenuItem", "MentesToolStripMenuItem", "SoforokToolStripMenuItem", "UtvonalBeallitasToolStripMenuItem",
                              "TovabbiToolStripMenuItem"}
                          Dim ablakok As Type() = {GetType(CarMonitor.Adatlap), GetType(CarMonitor.Adatmodositasuzemanyag), GetType(CarMonitor.Adatmodositasutv),
-                             GetType(CarMonitor.DataGrid), GetType(CarMonitor.GoogleMap), GetType(CarMonitor.Gyors),
+                             GetType(CarMonitor.DataGrid), GetType(CarMonitor.GoogleMap), GetType(CarMonitor.Grafikon), GetType(CarMonitor.Gyors),
                              GetType(CarMonitor.Gyorshajtas), GetType(CarMonitor.Sett_Backup), GetType(CarMonitor.Sett_Soforok), GetType(CarMonitor.Sett_Utvonalak),
                              GetType(CarMonitor.Tovabbi_Statisztika)}
                          For i As Integer = 0 To menupontok.Length - 1

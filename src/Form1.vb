@@ -8,14 +8,7 @@ Imports System.Xml
 Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Try
-            Dim xmldocszgk As New XmlDocument
-            xmldocszgk.Load(Application.StartupPath & "\szgk.xml")
-            For Each node As XmlNode In xmldocszgk.SelectNodes("Carmonitor/szgk/frsz")
-                ComboBox1.Items.Add(node.InnerText)
-            Next
-        Catch
-        End Try
+        ListaBetoltese(ComboBox1, "szgk.xml", "Carmonitor/szgk/frsz")
         ListaBetoltese(ComboBox7, "soforlista.xml", "Carmonitor/sofor/nev")
         ListaBetoltese(ComboBox8, "soforlista.xml", "Carmonitor/sofor/nev")
         ListaBetoltese(ComboBox9, "soforlista.xml", "Carmonitor/sofor/nev")

@@ -245,7 +245,7 @@ Partial Class Adatmodositasutv
         '
         Me.Button1.Location = New System.Drawing.Point(175, 94)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(100, 21)
+        Me.Button1.Size = New System.Drawing.Size(100, 22)
         Me.Button1.TabIndex = 69
         Me.Button1.Text = "Törlés"
         Me.Button1.UseVisualStyleBackColor = True
@@ -266,7 +266,7 @@ Partial Class Adatmodositasutv
         Me.DataGridView4.RowHeadersVisible = False
         Me.DataGridView4.RowHeadersWidth = 20
         Me.DataGridView4.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.DataGridView4.RowTemplate.Height = 17
+        Me.DataGridView4.RowTemplate.Height = 18
         Me.DataGridView4.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.DataGridView4.Size = New System.Drawing.Size(684, 187)
         Me.DataGridView4.TabIndex = 42

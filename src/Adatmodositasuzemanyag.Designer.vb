@@ -86,7 +86,7 @@ Partial Class Adatmodositasuzemanyag
         Me.DataGridView1.RowHeadersVisible = False
         Me.DataGridView1.RowHeadersWidth = 20
         Me.DataGridView1.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.DataGridView1.RowTemplate.Height = 17
+        Me.DataGridView1.RowTemplate.Height = 18
         Me.DataGridView1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.DataGridView1.Size = New System.Drawing.Size(666, 160)
         Me.DataGridView1.TabIndex = 9

@@ -83,7 +83,7 @@ Partial Class DataGrid
         DataGridViewCellStyle28.NullValue = Nothing
         Me.DataGridView2.RowsDefaultCellStyle = DataGridViewCellStyle28
         Me.DataGridView2.RowTemplate.DefaultCellStyle.NullValue = Nothing
-        Me.DataGridView2.RowTemplate.Height = 17
+        Me.DataGridView2.RowTemplate.Height = 19
         Me.DataGridView2.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.DataGridView2.Size = New System.Drawing.Size(645, 510)
         Me.DataGridView2.TabIndex = 35
@@ -111,7 +111,7 @@ Partial Class DataGrid
         Me.DataGridView3.RowHeadersVisible = False
         Me.DataGridView3.RowHeadersWidth = 20
         Me.DataGridView3.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
-        Me.DataGridView3.RowTemplate.Height = 17
+        Me.DataGridView3.RowTemplate.Height = 18
         Me.DataGridView3.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.DataGridView3.Size = New System.Drawing.Size(40, 40)
         Me.DataGridView3.TabIndex = 54
@@ -161,7 +161,7 @@ Partial Class DataGrid
         DataGridViewCellStyle33.NullValue = Nothing
         Me.DataGridView1.RowsDefaultCellStyle = DataGridViewCellStyle33
         Me.DataGridView1.RowTemplate.DefaultCellStyle.NullValue = Nothing
-        Me.DataGridView1.RowTemplate.Height = 17
+        Me.DataGridView1.RowTemplate.Height = 18
         Me.DataGridView1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.DataGridView1.Size = New System.Drawing.Size(44, 40)
         Me.DataGridView1.TabIndex = 53

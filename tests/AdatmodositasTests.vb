@@ -21,6 +21,8 @@ Public Class AdatmodositasTests
                          Dim utv = MyProject.Forms.Adatmodositasutv
                          Assert.Equal({"2025. 04. 01. 10:00:00", "2025. 03. 01. 10:00:00"}, utv.ComboBox2.Items.Cast(Of String)())
                          utv.ComboBox2.SelectedIndex = 0
+                         Assert.True(Seged.Rajzol(utv.DataGridView4, utv.DataGridView4.GetCellDisplayRectangle(0, 0, False)))
+                         Assert.True(Seged.Rajzol(utv.Button1, utv.Button1.ClientRectangle))
                          Assert.Equal({"2025. 04. 01.", "GAS456", "Pécs", "Győr", "Nagy Anna", "250"}, {utv.TextBox6.Text, utv.TextBox5.Text, utv.TextBox1.Text, utv.TextBox2.Text, utv.TextBox3.Text, utv.TextBox4.Text})
                          utv.Button1.PerformClick()
                          Assert.Equal({"Baja"}, XDocument.Load(Path.Combine(Seged.Mappa, "utvonalak.xml")).Root.Elements("utvonal").Select(Function(u) u.Element("start").Value))
@@ -45,6 +47,7 @@ Public Class AdatmodositasTests
                          Dim ablak = MyProject.Forms.Adatmodositasuzemanyag
                          Assert.Equal("ABC123", ablak.ComboBox1.Text)
                          Assert.Equal({"2025. 02. 05. 10:00:00", "2025. 01. 05. 10:00:00"}, ablak.ComboBox2.Items.Cast(Of String)())
+                         Assert.True(Seged.Rajzol(ablak.DataGridView1, ablak.DataGridView1.GetCellDisplayRectangle(0, 0, False)))
 
                          ablak.ComboBox2.SelectedIndex = 1
                          Assert.Equal({"2025. 01. 05.", "MOL", "100500", "40", "24000", "Kiss Béla"}, {ablak.DateTimePicker1.Text, ablak.ComboBox3.Text, ablak.TextBox1.Text, ablak.TextBox2.Text, ablak.TextBox3.Text, ablak.TextBox4.Text})

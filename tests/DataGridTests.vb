@@ -21,6 +21,8 @@ Public Class DataGridTests
                                        "Tankolások összege (Benzin)|42 000 Ft", "Tankolások összege (Autógáz)|27 000 Ft", "KM költség|115,00 Ft",
                                        "Üzemanyagár Min. (Benzin)|600 Ft", "Üzemanyagár Min. (Autógáz)|300 Ft",
                                        "Üzemanyagár Max. (Benzin)|600 Ft", "Üzemanyagár Max. (Autógáz)|300 Ft", "Átlagfogyasztás|26,67 l/100 km", "|"}, Sorok())
+                         Dim racs = MyProject.Forms.DataGrid.DataGridView2
+                         Assert.True(Seged.Rajzol(racs, racs.GetCellDisplayRectangle(0, 0, False)))
                      End Sub)
     End Sub
 

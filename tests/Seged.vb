@@ -111,6 +111,24 @@ Public NotInheritable Class Seged
         Ir("GAS456/gaz.xml", "<Carmonitor>" & Tankolas("2025. 01. 10.", 50100, 50, 15000) & Tankolas("2025. 01. 20.", 50500, 40, 12000) & "</Carmonitor>")
     End Sub
 
+    ''' <summary>
+    ''' Igaz, ha a vezérlő a terület belsejébe (kerete nélkül) szöveget rajzol, vagyis ott egynél
+    ''' több szín látszik.
+    ''' </summary>
+    Public Shared Function Rajzol(ByVal vezerlo As Control, ByVal terulet As Rectangle) As Boolean
+        Using kep As New Bitmap(vezerlo.Width, vezerlo.Height)
+            vezerlo.DrawToBitmap(kep, New Rectangle(Point.Empty, vezerlo.Size))
+            terulet.Inflate(-3, -3)
+            Dim szinek As New HashSet(Of Color)
+            For x As Integer = terulet.Left To terulet.Right - 1
+                For y As Integer = terulet.Top To terulet.Bottom - 1
+                    szinek.Add(kep.GetPixel(x, y))
+                Next
+            Next
+            Return szinek.Count > 1
+        End Using
+    End Function
+
     ''' <summary>Új, megjelenített alapértelmezett főablak, amely a fájlokat frissen olvassa be.</summary>
     Public Shared Function Fo() As CarMonitor.Form1
         For Each ablak As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()

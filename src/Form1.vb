@@ -55,10 +55,23 @@ Public Class Form1
             ComboBox4.Enabled = False
         End Try
         Kijelzes()
+        Atadas()
     End Sub
 
     Private Sub ToolStripComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox2.SelectedIndexChanged
         Kijelzes()
+        Atadas()
+    End Sub
+
+    ''' <summary>
+    ''' A többi ablak az alapértelmezett főablakot olvassa, ezért egy új főablak minden
+    ''' kiválasztását átadja neki; a -1 miatt az a fájlokat azonos gépkocsinál is újra beolvassa.
+    ''' </summary>
+    Private Sub Atadas()
+        If Me Is My.Forms.Form1 Then Exit Sub
+        My.Forms.Form1.ComboBox1.SelectedIndex = -1
+        My.Forms.Form1.ComboBox1.SelectedIndex = ComboBox1.SelectedIndex
+        My.Forms.Form1.ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.SelectedIndex
     End Sub
 
     ''' <summary>
@@ -165,14 +178,9 @@ Public Class Form1
 
     ''' <summary>
     ''' A főablak elrejtőzik, amíg a megnyitott ablak látszik; az ablak bezárásakor új főablak
-    ''' nyílik. A többi ablak az alapértelmezett főablakot olvassa, ezért egy új főablak a
-    ''' kiválasztását előbb átadja neki.
+    ''' nyílik.
     ''' </summary>
     Private Sub Megnyitas(ByVal ablak As Form)
-        If Me IsNot My.Forms.Form1 Then
-            My.Forms.Form1.ComboBox1.SelectedIndex = ComboBox1.SelectedIndex
-            My.Forms.Form1.ToolStripComboBox2.SelectedIndex = ToolStripComboBox2.SelectedIndex
-        End If
         ' Az összesítő a kiválasztás utáni gépkocsikat listázza, ezért az elsőtől indul.
         If TypeOf ablak Is DataGrid Then My.Forms.Form1.ComboBox1.SelectedIndex = -1
         Me.Hide()

@@ -125,11 +125,14 @@ Public Class Form1Tests
         Seged.Futtat(Sub()
                          Seged.Adatok()
                          Seged.Fo()
+                         Seged.Ir("ABC123/tankolas.xml", "<Carmonitor>" & Seged.Tankolas("2025. 01. 05.", 100500, 40, 24000) & "</Carmonitor>")
                          Dim uj As New CarMonitor.Form1
                          uj.Show()
-                         uj.ComboBox1.SelectedIndex = 1
                          uj.AdatlapToolStripMenuItem.PerformClick()
-                         Assert.Equal("GAS456", MyProject.Forms.Adatlap.TextBox46.Text)
+                         Assert.Equal("1 db", MyProject.Forms.Adatlap.TextBox24.Text)
+                         uj.ComboBox1.SelectedIndex = 1
+                         uj.GrafikonToolStripMenuItem.PerformClick()
+                         Assert.StartsWith("GAS456", MyProject.Forms.Grafikon.Chart1.Titles(0).Text)
                          uj.Dispose()
                      End Sub)
     End Sub

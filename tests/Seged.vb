@@ -32,6 +32,15 @@ Public NotInheritable Class Seged
         szal.IsBackground = True
         szal.Start()
         kesz.WaitOne()
+        ' A folyamat végén megszakadó felületszál bezárná a nyitva maradt ablakokat, és azok új főablakot nyitnának.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Futtat(AddressOf Eldob)
+    End Sub
+
+    ''' <summary>Minden ablakot eldob, bezárási események nélkül.</summary>
+    Private Shared Sub Eldob()
+        For Each ablak As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
+            If ablak IsNot vezerlo Then ablak.Dispose()
+        Next
     End Sub
 
     Private Shared Sub Valaszol(ByVal sender As Object, ByVal e As EventArgs)
@@ -131,9 +140,7 @@ Public NotInheritable Class Seged
 
     ''' <summary>Új, megjelenített alapértelmezett főablak, amely a fájlokat frissen olvassa be.</summary>
     Public Shared Function Fo() As CarMonitor.Form1
-        For Each ablak As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
-            If ablak IsNot vezerlo Then ablak.Dispose()
-        Next
+        Eldob()
         MyProject.Forms.Form1 = Nothing
         MyProject.Forms.Form1.Show()
         Return MyProject.Forms.Form1

@@ -203,11 +203,10 @@ Public Class Tovabbi_Statisztika
                     ' or éves adds no insurance rows. A missing KötbiztFizetés, Kötbizt or
                     ' KötbiztBónusz element throws, and nothing in this method catches it.
                     Dim ma As DateTime = DateTime.Parse(DateTime.Now)
-                    ' Going back by today's day number lands on the last day of the previous
-                    ' month, and adding one month keeps that day number, clamped to the current
-                    ' month's length. For example, in a 31-day month that follows a 30-day month,
-                    ' the result is day 30 of the current month, at the current time of day.
-                    Dim holnapiho As DateTime = DateTime.Parse(Now.AddDays(Now.Day * -1).AddMonths(1))
+                    ' Going back by one less than today's day number lands on the first day of the
+                    ' current month, and adding one month gives the first day of next month, at
+                    ' the current time of day.
+                    Dim holnapiho As DateTime = DateTime.Parse(Now.AddDays((Now.Day - 1) * -1).AddMonths(1))
                     Dim hailyInterval As TimeSpan = holnapiho.Subtract(ma)
                     ' TimeSpan.Days keeps only whole days and drops the rest, so 14 days and 20
                     ' hours counts as 14.
@@ -854,9 +853,9 @@ Public Class Tovabbi_Statisztika
                         ' The distance string is converted to a number for the division. For
                         ' example, 48000 spent over 1200 km gives 40 per km, shown as currency
                         ' with two decimals. A distance of 0 gives infinity rather than an
-                        ' exception. The replace turns that into NINCS ADAT only where the
-                        ' culture's infinity symbol is "végtelen".
-                        UjItem.SubItems.Add(Math.Round((osszeg_benz + osszeg_auto) / osszut_szoveg, 2).ToString("c").Replace("végtelen", "NINCS ADAT"))
+                        ' exception. The replace turns the culture's infinity symbol into
+                        ' NINCS ADAT.
+                        UjItem.SubItems.Add(Math.Round((osszeg_benz + osszeg_auto) / osszut_szoveg, 2).ToString("c").Replace(System.Globalization.NumberFormatInfo.CurrentInfo.PositiveInfinitySymbol, "NINCS ADAT"))
 
                         ListView1.Items.Add(UjItem)
                         UjItem.Group = group
@@ -954,9 +953,9 @@ Public Class Tovabbi_Statisztika
                         ' 8.5 l/100km.
                         Dim szov As String = (Math.Round(((osszmennyiseg_benz - benz) + (osszmennyiseg_auto - gaz)) / osszut * 100, 2)) & " l/100km"
                         ' With 0 km and nothing left after the subtraction, 0 / 0 gives NaN rather
-                        ' than an exception. The replace shows NINCS ADAT only where the culture's
-                        ' NaN symbol is "nem szám".
-                        UjItem.SubItems.Add(szov.Replace("nem szám l/100km", "NINCS ADAT"))
+                        ' than an exception. The replace shows the culture's NaN symbol as
+                        ' NINCS ADAT.
+                        UjItem.SubItems.Add(szov.Replace(System.Globalization.NumberFormatInfo.CurrentInfo.NaNSymbol & " l/100km", "NINCS ADAT"))
 
                         ListView1.Items.Add(UjItem)
                         UjItem.Group = group
@@ -1080,7 +1079,7 @@ Public Class Tovabbi_Statisztika
                         UjItem.Text = "KM költség"
                         ' Same division as the Autógáz branch but with one grid's total. For
                         ' example, 30000 over 1000 km gives 30 per km.
-                        UjItem.SubItems.Add(Math.Round(osszeg / osszut_szoveg, 2).ToString("c").Replace("végtelen", "NINCS ADAT"))
+                        UjItem.SubItems.Add(Math.Round(osszeg / osszut_szoveg, 2).ToString("c").Replace(System.Globalization.NumberFormatInfo.CurrentInfo.PositiveInfinitySymbol, "NINCS ADAT"))
 
                         ListView1.Items.Add(UjItem)
                         UjItem.Group = group
@@ -1155,7 +1154,7 @@ Public Class Tovabbi_Statisztika
                         ' Example: fill-ups of 40, 35 and 45 litres over 1000 km give (120 − 40) /
                         ' 1000 × 100 = 8 l/100km.
                         Dim szov As String = (Math.Round(((osszmennyiseg - benz)) / osszut * 100, 2)) & " l/100km"
-                        UjItem.SubItems.Add(szov.Replace("nem szám l/100km", "NINCS ADAT"))
+                        UjItem.SubItems.Add(szov.Replace(System.Globalization.NumberFormatInfo.CurrentInfo.NaNSymbol & " l/100km", "NINCS ADAT"))
 
                         ListView1.Items.Add(UjItem)
                         UjItem.Group = group

@@ -58,7 +58,7 @@ Public Class StatisztikaTests
         Seged.Futtat(Sub()
                          Seged.Adatok()
                          Seged.Ir("szgk.xml", "<Carmonitor><szgk><frsz>ABC123</frsz></szgk></Carmonitor>")
-                         Seged.Auto("ABC123", muszaki:=Date.Today.AddDays(10).ToShortDateString(), olajcsere:="80000", szij:="41000")
+                         Seged.Auto("ABC123", muszaki:=Date.Today.AddDays(10).ToShortDateString(), olajcsere:="80000", szij:="41000", fizetes:="havi")
                          Seged.Ir("ABC123/tankolas.xml", "<Carmonitor>" & Seged.Tankolas("2025. 01. 05.", 100500, 40, 24000) & "</Carmonitor>")
                          Seged.Fo().TovabbiToolStripMenuItem.PerformClick()
                          Dim ts = MyProject.Forms.Tovabbi_Statisztika
@@ -69,6 +69,9 @@ Public Class StatisztikaTests
                          Assert.Equal({Color.Gold, Color.MistyRose, Color.Gold}, ts.ListView1.Items.Cast(Of ListViewItem).Skip(2).Take(3).Select(Function(i) i.BackColor))
                          Assert.Contains("ABC123 | Tankolások száma | 1 db", sorok)
                          Assert.Contains("ABC123 | Megtett út | 0 km", sorok)
+                         Assert.Contains("ABC123 | KM költség | NINCS ADAT", sorok)
+                         Assert.Contains("ABC123 | Átlagfogyasztás | NINCS ADAT", sorok)
+                         Assert.Contains(sorok, Function(s) s.StartsWith("ABC123 | Befizetés esedékessége | " & DateSerial(Date.Today.Year, Date.Today.Month + 1, 1).ToShortDateString() & " | "))
 
                          File.Delete(Path.Combine(Seged.Mappa, "ABC123", "tankolas.xml"))
                          Seged.Fo().TovabbiToolStripMenuItem.PerformClick()

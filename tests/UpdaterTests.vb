@@ -35,6 +35,27 @@ Public Class UpdaterTests
                      End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A program verziója sima négyrészes szám. A tesztben a futó program a tesztfuttató, ezért a
+    ''' kiszolgált ver.upd az ő verzióját kapja.
+    ''' </summary>
+    <Fact>
+    Public Sub Azonos_verzional_nincs_szukseg_frissitesre()
+        Assert.Equal("1.0.0.0", FileVersionInfo.GetVersionInfo(GetType(CarMonitor.Updater).Assembly.Location).ProductVersion)
+        Dim kiszolgalt As String = Path.Combine(Seged.Tarolo, "stubs", "server", "bin", "Debug", "files", "www.update-host.example", "update", "ver.upd")
+        Seged.Futtat(Sub()
+                         Seged.Adatok()
+                         File.WriteAllText(kiszolgalt, System.Windows.Forms.Application.ProductVersion)
+                         Try
+                             Using New Kiszolgalo()
+                                 Assert.Equal("A legfrissebb verzióval rendelkezel!", Frissito().TextBox4.Text)
+                             End Using
+                         Finally
+                             File.Copy(Path.Combine(Fajlok, "www.update-host.example", "update", "ver.upd"), kiszolgalt, True)
+                         End Try
+                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub Elerhetetlen_szervernel_uzen_es_bezarul()
         Seged.Futtat(Sub()

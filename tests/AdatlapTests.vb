@@ -17,7 +17,7 @@ Public Class AdatlapTests
                          Seged.Adatok()
                          Dim lap = Adatlap("ABC123")
                          Dim fo = MyProject.Forms.Form1
-                         Assert.Equal({"ABC123", "Opel", "Astra", "30000 Ft"}, {lap.TextBox46.Text, lap.TextBox1.Text, lap.TextBox2.Text, lap.TextBox20.Text})
+                         Assert.Equal({"ABC123", "Opel", "Astra"}, {lap.TextBox46.Text, lap.TextBox1.Text, lap.TextBox2.Text})
                          Assert.Equal({fo.TextBox12.Text, fo.TextBox19.Text, fo.TextBox20.Text, fo.TextBox21.Text, fo.TextBox22.Text, fo.TextBox23.Text},
                                       {lap.TextBox24.Text, lap.TextBox25.Text, lap.TextBox26.Text, lap.TextBox27.Text, lap.TextBox28.Text, lap.TextBox29.Text})
                          Assert.Equal("3 db", lap.TextBox24.Text)

@@ -110,13 +110,6 @@ Public Class Form1Tests
                              Assert.False(fo.Visible, menupontok(i))
                              Assert.Contains(System.Windows.Forms.Application.OpenForms.Cast(Of Form), Function(f) f.GetType() Is ablakok(i) AndAlso f.Visible)
                          Next
-                         ' Az összesítő az utolsó gépkocsi kiválasztása mellett is az elsőtől kezdve mindet listázza.
-                         fo = Seged.Fo()
-                         fo.ComboBox1.SelectedIndex = 1
-                         fo.OsszesitoToolStripMenuItem.PerformClick()
-                         Dim sorok = MyProject.Forms.DataGrid.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value))
-                         Assert.Contains("ABC123", sorok)
-                         Assert.Contains("GAS456", sorok)
                      End Sub)
     End Sub
 

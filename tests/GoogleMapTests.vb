@@ -26,6 +26,20 @@ Public Class GoogleMapTests
     End Sub
 
     <Fact>
+    Public Sub Az_utvonaltervezes_mindket_hely_koordinatait_mutatja()
+        Seged.Futtat(Sub()
+                         Seged.Adatok()
+                         Using New Kiszolgalo()
+                             Dim ablak = Terkep()
+                             ablak.txtHonnan.Text = "Baja"
+                             ablak.txtHova.Text = "Szeged"
+                             ablak.Button2.PerformClick()
+                             Assert.Equal("Baja, Hungary - 46.1803, 18.9543 >>> Szeged, Hungary - 46.2530, 20.1414", ablak.ToolStripStatusLabel1.Text)
+                         End Using
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub A_beallitasok_penznemet_es_sugot_adnak()
         Seged.Futtat(Sub()
                          Seged.Adatok()

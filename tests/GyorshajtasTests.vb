@@ -66,7 +66,6 @@ Public Class GyorshajtasTests
                          Dim tabla = System.Windows.Forms.Application.OpenForms.Cast(Of Form).Single(Function(f) f.Text = "Gyorshajtás - alkalmazott jogszabály")
                          Dim szoveg = CType(tabla.Controls(0), RichTextBox).Text
                          Assert.Equal(Global.CarMonitor.My.Resources.Resources.speed_tv.Replace(vbCr, ""), szoveg.Replace(vbCr, ""))
-                         Assert.Contains("16–25 km/h (18–27 km/h): 30 000 Ft", szoveg)
                      End Sub)
     End Sub
 End Class

@@ -71,24 +71,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
         ''' <summary>
         ''' Every series with a Y member gets one point per row of DataSource (a DataSet's first
-        ''' table, a DataTable or a DataView): its X member's text as label and its Y member as
-        ''' number (text is read with a dot as decimal separator).
+        ''' table): its X member's text as label and its Y member as number (text is read with a
+        ''' dot as decimal separator).
         ''' </summary>
         Public Sub DataBind()
-            Dim sorok As IEnumerable(Of DataRowView)
-            If TypeOf DataSource Is DataSet Then
-                sorok = CType(DataSource, DataSet).Tables(0).DefaultView.Cast(Of DataRowView)()
-            ElseIf TypeOf DataSource Is DataTable Then
-                sorok = CType(DataSource, DataTable).DefaultView.Cast(Of DataRowView)()
-            ElseIf TypeOf DataSource Is DataView Then
-                sorok = CType(DataSource, DataView).Cast(Of DataRowView)()
-            Else
-                Throw New ArgumentException("DataSource must be a DataSet, DataTable or DataView.")
-            End If
             For Each s As Series In Series
                 If s.YValueMembers = "" Then Continue For
                 s.Points.Clear()
-                For Each sor As DataRowView In sorok
+                For Each sor As DataRowView In CType(DataSource, DataSet).Tables(0).DefaultView
                     Dim p As New DataPoint With {.YValues = {Convert.ToDouble(sor(s.YValueMembers), CultureInfo.InvariantCulture)}}
                     If s.XValueMember <> "" Then p.AxisLabel = Convert.ToString(sor(s.XValueMember))
                     s.Points.Add(p)

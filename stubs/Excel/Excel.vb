@@ -9,22 +9,13 @@ Public Class Application
 End Class
 
 Public Class Workbooks
-    Friend ReadOnly Open As New List(Of Workbook)
-
     Public Function Add(Optional ByVal Template As Object = Nothing) As Workbook
-        Dim book As New Workbook(Me)
-        Open.Add(book)
-        Return book
+        Return New Workbook
     End Function
 End Class
 
 Public Class Workbook
-    Private ReadOnly owner As Workbooks
     Private ReadOnly sheets As New List(Of Worksheet) From {New Worksheet("Sheet1")}
-
-    Friend Sub New(ByVal owner As Workbooks)
-        Me.owner = owner
-    End Sub
 
     ''' <summary>A sheet by its 1-based number.</summary>
     Public ReadOnly Property Worksheets(ByVal Index As Object) As Worksheet
@@ -34,7 +25,6 @@ Public Class Workbook
     End Property
 
     Public Sub Close()
-        owner.Open.Remove(Me)
     End Sub
 
     ''' <summary>Writes the workbook as SpreadsheetML (Excel 2003 XML): values, fonts, alignments, borders, number formats, column widths.</summary>
@@ -155,9 +145,8 @@ Friend Class Cell
         Dim b As String = ""
         For i As Integer = 0 To 3
             If Edges(i) <> 0 Then
-                ' xlHairline 1, xlThin 2, xlMedium -4138, xlThick 4 -> SpreadsheetML 0..3
-                Dim weight As Integer = If(Edges(i) = -4138, 2, If(Edges(i) >= 4, 3, Edges(i) - 1))
-                b &= "<Border" & ss & "Position=""" & names(i) & """ ss:LineStyle=""Continuous"" ss:Weight=""" & weight & """/>"
+                ' xlThin 2 -> SpreadsheetML 1
+                b &= "<Border" & ss & "Position=""" & names(i) & """ ss:LineStyle=""Continuous"" ss:Weight=""" & Edges(i) - 1 & """/>"
             End If
         Next
         If b <> "" Then s &= "<Borders>" & b & "</Borders>"
@@ -166,18 +155,10 @@ Friend Class Cell
         Return s
     End Function
 
-    ''' <summary>Excel's alignment codes: the short ones (1, 2, 3...) and the xl constants.</summary>
+    ''' <summary>Excel's short alignment codes (1, 2, 3...).</summary>
     Private Shared Function AlignName(ByVal code As Object, ByVal shortNames() As String) As String
         If code Is Nothing Then Return Nothing
-        Select Case CInt(code)
-            Case -4131 : Return "Left"
-            Case -4108 : Return "Center"
-            Case -4152 : Return "Right"
-            Case -4160 : Return "Top"
-            Case -4107 : Return "Bottom"
-            Case 1 To shortNames.Length : Return shortNames(CInt(code) - 1)
-        End Select
-        Return Nothing
+        Return shortNames(CInt(code) - 1)
     End Function
 End Class
 
@@ -222,39 +203,25 @@ Public Class Range
         End Set
     End Property
 
-    Public Property HorizontalAlignment As Object
-        Get
-            Return First().HorizontalAlignment
-        End Get
+    Public WriteOnly Property HorizontalAlignment As Object
         Set(ByVal v As Object)
             For Each c As Cell In All() : c.HorizontalAlignment = v : Next
         End Set
     End Property
 
-    Public Property VerticalAlignment As Object
-        Get
-            Return First().VerticalAlignment
-        End Get
+    Public WriteOnly Property VerticalAlignment As Object
         Set(ByVal v As Object)
             For Each c As Cell In All() : c.VerticalAlignment = v : Next
         End Set
     End Property
 
-    Public Property NumberFormat As Object
-        Get
-            Return First().NumberFormat
-        End Get
+    Public WriteOnly Property NumberFormat As Object
         Set(ByVal v As Object)
             For Each c As Cell In All() : c.NumberFormat = v : Next
         End Set
     End Property
 
-    Public Property ColumnWidth As Object
-        Get
-            Dim w As Double = 8.43
-            sheet.Widths.TryGetValue(c1, w)
-            Return w
-        End Get
+    Public WriteOnly Property ColumnWidth As Object
         Set(ByVal v As Object)
             For c As Integer = c1 To c2 : sheet.Widths(c) = CDbl(v) : Next
         End Set
@@ -293,19 +260,13 @@ Public Class Font
         Me.range = range
     End Sub
 
-    Public Property Bold As Object
-        Get
-            Return range.First().Bold
-        End Get
+    Public WriteOnly Property Bold As Object
         Set(ByVal v As Object)
             For Each c As Cell In range.All() : c.Bold = CBool(v) : Next
         End Set
     End Property
 
-    Public Property Size As Object
-        Get
-            Return range.First().Size
-        End Get
+    Public WriteOnly Property Size As Object
         Set(ByVal v As Object)
             For Each c As Cell In range.All() : c.Size = CDbl(v) : Next
         End Set
@@ -320,10 +281,7 @@ Public Class Borders
         Me.range = range
     End Sub
 
-    Public Property Weight As Object
-        Get
-            Return range.First().Edges(0)
-        End Get
+    Public WriteOnly Property Weight As Object
         Set(ByVal v As Object)
             For Each c As Cell In range.All()
                 For i As Integer = 0 To 3 : c.Edges(i) = CInt(v) : Next

@@ -29,12 +29,6 @@ Namespace MSXML2
         Public Sub send(Optional ByVal varBody As Object = Nothing) Implements XMLHTTP60.send
             Dim req As WebRequest = WebRequest.Create(url)
             req.Method = method
-            If varBody IsNot Nothing Then
-                Dim body() As Byte = Encoding.UTF8.GetBytes(CStr(varBody))
-                Using s As Stream = req.GetRequestStream()
-                    s.Write(body, 0, body.Length)
-                End Using
-            End If
             Dim resp As WebResponse
             Try
                 resp = req.GetResponse()

@@ -18,9 +18,6 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
         Public Property PrinterSettings As PrinterSettings
         Public Property PrintFileName As String
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal container As IContainer)
             If container IsNot Nothing Then container.Add(Me)
         End Sub

@@ -6,7 +6,8 @@
 '  - any other URL is served from files/HOST/PATH (beside Server.exe, copied from stubs/server/files),
 '    a query appended as "_QUERY" with characters other than letters, digits, '.', '-' turned to '_':
 '    http://update-host.example/request.php?2 -> files/update-host.example/request.php_2.
-'  - a missing file: 404. Every answer has Content-Length and Connection: close.
+'  - a missing file: 404. Every answer has Content-Length, Connection: close and Proxy-Connection: close
+'    (Mono keeps a proxied connection open unless the proxy closes it too).
 Imports System.Globalization
 Imports System.IO
 Imports System.Net
@@ -51,19 +52,12 @@ Module Server
                 stream.ReadTimeout = 10000
                 Dim head As String = ReadHead(stream)
                 Dim lines As String() = head.Split({vbCrLf, vbLf}, StringSplitOptions.None)
-                Dim target As String = lines(0).Split(" "c)(1)
-                Dim host As String = ""
-                For Each line As String In lines
-                    If line.StartsWith("Host:", StringComparison.OrdinalIgnoreCase) Then host = line.Substring(5).Trim()
-                Next
-                If target.StartsWith("http://", StringComparison.OrdinalIgnoreCase) Then
-                    target = target.Substring(7)
-                    Dim slash As Integer = target.IndexOf("/"c)
-                    If slash < 0 Then target &= "/" : slash = target.Length - 1
-                    host = target.Substring(0, slash)
-                    target = target.Substring(slash)
-                End If
-                host = host.Split(":"c)(0).ToLowerInvariant()
+                ' Through the proxy the request line holds the full URL: http://HOST/PATH?QUERY.
+                Dim target As String = lines(0).Split(" "c)(1).Substring(7)
+                Dim slash As Integer = target.IndexOf("/"c)
+                If slash < 0 Then target &= "/" : slash = target.Length - 1
+                Dim host As String = target.Substring(0, slash).Split(":"c)(0).ToLowerInvariant()
+                target = target.Substring(slash)
                 Dim q As Integer = target.IndexOf("?"c)
                 Dim pathPart As String = If(q < 0, target, target.Substring(0, q))
                 Dim query As String = If(q < 0, "", target.Substring(q + 1))
@@ -102,7 +96,7 @@ Module Server
 
     Private Sub Answer(stream As Stream, status As String, type As String, body As Byte())
         Dim head As String = "HTTP/1.1 " & status & vbCrLf & "Content-Type: " & type & vbCrLf &
-            "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf
+            "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & "Proxy-Connection: close" & vbCrLf & vbCrLf
         Dim h As Byte() = Encoding.ASCII.GetBytes(head)
         stream.Write(h, 0, h.Length)
         stream.Write(body, 0, body.Length)
@@ -124,7 +118,7 @@ Module Server
         If best < 0 OrElse address.Trim() = "" Then
             xml.Append(" <status>ZERO_RESULTS</status>" & vbLf)
         Else
-            xml.Append(" <status>OK</status>" & vbLf & " <result>" & vbLf & "  <type>locality</type>" & vbLf)
+            xml.Append(" <status>OK</status>" & vbLf & " <result>" & vbLf)
             xml.Append("  <formatted_address>" & SecurityElement.Escape(Places(best, 1)) & "</formatted_address>" & vbLf)
             xml.Append("  <geometry>" & vbLf & "   <location>" & vbLf)
             xml.Append("    <lat>" & Places(best, 2) & "</lat>" & vbLf & "    <lng>" & Places(best, 3) & "</lng>" & vbLf)

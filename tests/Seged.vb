@@ -124,9 +124,9 @@ Public NotInheritable Class Seged
     ''' Igaz, ha a vezérlő a terület belsejébe (kerete nélkül) szöveget rajzol, vagyis ott egynél
     ''' több szín látszik.
     ''' </summary>
-    Public Shared Function Rajzol(ByVal vezerlo As Control, ByVal terulet As Rectangle) As Boolean
-        Using kep As New Bitmap(vezerlo.Width, vezerlo.Height)
-            vezerlo.DrawToBitmap(kep, New Rectangle(Point.Empty, vezerlo.Size))
+    Public Shared Function Rajzol(ByVal elem As Control, ByVal terulet As Rectangle) As Boolean
+        Using kep As New Bitmap(elem.Width, elem.Height)
+            elem.DrawToBitmap(kep, New Rectangle(Point.Empty, elem.Size))
             terulet.Inflate(-3, -3)
             Dim szinek As New HashSet(Of Color)
             For x As Integer = terulet.Left To terulet.Right - 1

@@ -44,10 +44,10 @@ Partial Public Class Adatlap
         bitmap2.Save(Path.Combine(Application.StartupPath, Form1.TextBox46.Text, "car.jpg"), Imaging.ImageFormat.Jpeg)
         bitmap2.Dispose()
         ' Reading through a stream that is then closed leaves car.jpg unlocked, so Button4 can
-        ' delete it later.
-        Dim fs As New FileStream(Application.StartupPath & "\" & Form1.TextBox46.Text & "\car.jpg", FileMode.Open, FileAccess.Read)
-        PictureBox1.Image = Image.FromStream(fs)
-        fs.Close()
+        ' delete it later; the image is copied out of the stream, so it stays valid.
+        Using fs As New FileStream(Application.StartupPath & "\" & Form1.TextBox46.Text & "\car.jpg", FileMode.Open, FileAccess.Read)
+            PictureBox1.Image = New Bitmap(Image.FromStream(fs))
+        End Using
         Me.Refresh()
     End Sub
 

@@ -55,9 +55,10 @@ Partial Public Class Adatlap
         If File.Exists(Application.StartupPath & "\" & Form1.TextBox46.Text & "\car.jpg") Then
             PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
             PictureBox1.BorderStyle = BorderStyle.Fixed3D
-            Dim imagetoloadstream As New FileStream(Application.StartupPath & "\" & Form1.TextBox46.Text & "\car.jpg", FileMode.Open, FileAccess.Read)
-            PictureBox1.Image = Image.FromStream(imagetoloadstream)
-            imagetoloadstream.Close()
+            ' The image is copied out of the stream, so it stays valid once the stream is closed.
+            Using imagetoloadstream As New FileStream(Application.StartupPath & "\" & Form1.TextBox46.Text & "\car.jpg", FileMode.Open, FileAccess.Read)
+                PictureBox1.Image = New Bitmap(Image.FromStream(imagetoloadstream))
+            End Using
         Else
             PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
             PictureBox1.BorderStyle = BorderStyle.Fixed3D
@@ -154,7 +155,7 @@ Partial Public Class Adatlap
             End If
         Next
         ' Any exception in this block, such as a missing file, a missing element or a missing
-        ' attribute, is swallowed. Boxes filled before the failure keep their values and the rest
+        ' attribute, is reported. Boxes filled before the failure keep their values and the rest
         ' stay as designed.
         Try
             xmlfile3 = Application.StartupPath & "\" & Form1.TextBox46.Text & "\alapadatok.xml"
@@ -229,6 +230,7 @@ Partial Public Class Adatlap
                 End If
             Next
         Catch
+            MsgBox("Hiányos vagy helytelen adatok!", MsgBoxStyle.Exclamation)
         End Try
 
         ' This runs after the Try, so the main window's plate always replaces the Rendszám

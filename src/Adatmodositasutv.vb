@@ -95,9 +95,9 @@ Public Class Adatmodositasutv
         Dim path As String = Application.StartupPath + "\utvonalak.xml"
         Dim xmldoc As New Xml.XmlDocument
         xmldoc.Load(path)
-        ' If no rogzitve element matches the selected text, node2 is Nothing and the reads below
-        ' throw.
+        ' With no item selected, or no rogzitve matching it, there is nothing to show.
         Dim node2 As Xml.XmlNode = xmldoc.SelectSingleNode("/Carmonitor/utvonal[rogzitve='" & ComboBox2.SelectedItem & "']")
+        If node2 Is Nothing Then Exit Sub
         ' Child elements are read by position, so the file must keep this order: date, car, start,
         ' destination, driver, distance.
         TextBox6.Text = node2.ChildNodes.Item(0).InnerText

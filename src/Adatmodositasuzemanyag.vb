@@ -228,6 +228,8 @@ Public Class Adatmodositasuzemanyag
 
         Dim node1t As XmlNode
         node1t = xmldoc1t.SelectSingleNode("/Carmonitor/tankolas[rogzitve='" & Me.ComboBox2.SelectedItem & "']")
+        ' With no item selected, or no rogzitve matching it, there is nothing to show.
+        If node1t Is Nothing Then Exit Sub
         Try
             ' Children are read by position: 0 date, 1 station, 2 odometer, 3 quantity, 4 amount,
             ' 5 unit price, 6 driver or time, 7 time.
@@ -268,6 +270,8 @@ Public Class Adatmodositasuzemanyag
 
             Dim node2t As XmlNode
             node2t = xmldoc2t.SelectSingleNode("/Carmonitor/tankolas[rogzitve='" & Me.ComboBox2.SelectedItem & "']")
+            ' With no entry chosen, or none matching it, there is nothing to modify.
+            If node2t Is Nothing Then Exit Sub
 
             'a rekord modósítása
             node2t.ChildNodes(0).InnerText = Me.DateTimePicker1.Text
@@ -281,14 +285,15 @@ Public Class Adatmodositasuzemanyag
             node2t.ChildNodes(5).InnerText = Math.Round(CDbl(Me.TextBox3.Text) / CDbl(Me.TextBox2.Text), 1)
 
             ' The attribute fills the selection list and the element is used for lookup, so both
-            ' get the current time.
-            node2t.Attributes("rogzites").Value = Date.Now
+            ' get the same current time.
+            Dim most As String = Date.Now
+            node2t.Attributes("rogzites").Value = most
             ' A disabled driver box means the old layout without sofor, where child 6 holds the
             ' time.
             If Me.TextBox4.Enabled = False Then
-                node2t.ChildNodes(6).InnerText = Date.Now
+                node2t.ChildNodes(6).InnerText = most
             Else
-                node2t.ChildNodes(7).InnerText = Date.Now
+                node2t.ChildNodes(7).InnerText = most
                 node2t.ChildNodes(6).InnerText = Me.TextBox4.Text
             End If
             xmldoc2t.Save(xmldocument2t)

@@ -40,8 +40,8 @@ Public Class GoogleMap
         getGoogleMapsGeocode = ""
         sMapUrl = "http://maps.googleapis.com/maps/api/geocode/xml?sensor=false&address="
 
-        ' Only spaces are replaced. Every other character goes into the URL unchanged.
-        sMapUrl = sMapUrl & Replace(sAddr, " ", "+")
+        ' The address is URL-encoded: spaces become '+', and '&', '#' and '+' are escaped.
+        sMapUrl = sMapUrl & System.Net.WebUtility.UrlEncode(sAddr)
 
         'HTTP GET a Google-tol
         objGMXHR.open("GET", sMapUrl, False)
@@ -90,22 +90,23 @@ Public Class GoogleMap
             Dim irszam As String = String.Empty
             Dim sb As New StringBuilder
             sb.Append("http://maps.google.hu/maps?q=")
-            ' Each filled part gets ",+" after it, in street, city, county, postcode order, so "Fő
-            ' utca" and "Baja" give q=Fő+utca,+Baja,+ before the option flags.
+            ' Each filled part is URL-encoded and gets ",+" after it, in street, city, county,
+            ' postcode order, so "Fő utca" and "Baja" give q=F%C5%91+utca,+Baja,+ before the option
+            ' flags.
             If txtUtca.Text <> String.Empty Then
-                utca = txtUtca.Text.Replace(" ", "+")
+                utca = System.Net.WebUtility.UrlEncode(txtUtca.Text)
                 sb.Append(utca & ",+")
             End If
             If txtVaros.Text <> String.Empty Then
-                varos = txtVaros.Text.Replace(" ", "+")
+                varos = System.Net.WebUtility.UrlEncode(txtVaros.Text)
                 sb.Append(varos & ",+")
             End If
             If txtMegye.Text <> String.Empty Then
-                megye = txtMegye.Text.Replace(" ", "+")
+                megye = System.Net.WebUtility.UrlEncode(txtMegye.Text)
                 sb.Append(megye & ",+")
             End If
             If txtIrSzam.Text <> String.Empty Then
-                irszam = txtIrSzam.Text.Replace(" ", "+")
+                irszam = System.Net.WebUtility.UrlEncode(txtIrSzam.Text)
                 sb.Append(irszam & ",+")
             End If
 
@@ -183,13 +184,13 @@ Public Class GoogleMap
             Dim sb2 As New StringBuilder
             sb2.Append("http://maps.google.com/maps?saddr=")
             If txtHonnan.Text <> String.Empty Then
-                honnan = txtHonnan.Text.Replace(" ", "+")
+                honnan = System.Net.WebUtility.UrlEncode(txtHonnan.Text)
                 sb2.Append(honnan)
             End If
             If txtHova.Text <> String.Empty Then
-                ' Each ';' starts another waypoint, so "Szolnok;Baja" becomes
+                ' Each ';' (URL-encoded %3B) starts another waypoint, so "Szolnok;Baja" becomes
                 ' saddr=A+to:Szolnok+to:Baja, the format the tooltip describes.
-                hova = txtHova.Text.Replace(" ", "+").Replace(";", "+to:")
+                hova = System.Net.WebUtility.UrlEncode(txtHova.Text).Replace("%3B", "+to:")
                 sb2.Append("+to:" & hova & "&hl=hu&mra=ls")
             End If
 

@@ -431,10 +431,10 @@ Public Class Grafikon
         Chart1.DataBind()
         Chart1.Update()
       Catch
-        ' After a failed service read, the view switches back to the first fuel and the service
-        ' button stays disabled.
+        ' After a failed service read, the view switches back to the first fuel unless its own
+        ' read has failed already, and the service button stays disabled.
         MsgBox("Nincs szervíz adat!", MsgBoxStyle.Exclamation)
-        RadioButton1.Checked = True
+        If RadioButton1.Enabled Then RadioButton1.Checked = True
         RadioButton2.Enabled = False
       End Try
       Try
@@ -469,7 +469,7 @@ Public Class Grafikon
         Chart1.Update()
       Catch
         MsgBox("Nincs szervíz adat!", MsgBoxStyle.Exclamation)
-        RadioButton1.Checked = True
+        If RadioButton1.Enabled Then RadioButton1.Checked = True
         RadioButton2.Enabled = False
       End Try
       Try

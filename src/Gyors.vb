@@ -229,9 +229,9 @@ Public Class Gyors
             Adatgyujtes.Show()
             Adatgyujtes.ToolStripStatusLabel1.Text = "Rögzített gépkocsik átvizsgálása..."
             Adatgyujtes.Refresh()
-            ' Any exception in this block ends the run with nothing shown. The Catch is empty, so
-            ' this form stays hidden, Adatgyujtes stays open and the log keeps what was written so
-            ' far. A missing alapadatok.xml or a missing KötbiztFizetés element ends up here.
+            ' Any exception in this block ends the run: the Catch closes Adatgyujtes, shows this
+            ' form without an overview and reports the error, and the log keeps what was written
+            ' so far. A missing alapadatok.xml or a missing KötbiztFizetés element ends up here.
             Try
                 Try
                     ' OpenFile appends, so the previous overview has to be removed first. Kill
@@ -357,7 +357,10 @@ Public Class Gyors
                 ' Navigation happens only after the closing tags have been written and the last
                 ' WriteLog has closed the file.
                 WebBrowser1.Navigate(Application.StartupPath & "\" & "Riasztas.log")
-            Catch
+            Catch ex As Exception
+                Me.Show()
+                Adatgyujtes.Close()
+                MsgBox("Hiba történt a gépkocsik átvizsgálása során!" & vbNewLine & ex.Message, MsgBoxStyle.Critical)
             End Try
         Else
             MsgBox("Előbb rögzíts legalább egy gépkocsit!", MsgBoxStyle.Exclamation)

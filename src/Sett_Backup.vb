@@ -1,7 +1,8 @@
 Public Class Sett_Backup
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ' The archiver is written out from resources on every click and deleted again at a_b_c.
+        ' The archiver is written out from resources on every click and deleted again at a_b_c,
+        ' or at once when the dialog is not confirmed.
         IO.File.WriteAllBytes(Application.StartupPath & "\7za.exe", My.Resources._7za)
         Using savedialog As New SaveFileDialog()
             savedialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
@@ -115,7 +116,9 @@ Public Class Sett_Backup
                 End Try
             End If
         End Using
-        ' Reached only when the dialog is not confirmed; the a_b_c block runs only through GoTo.
+        ' Reached only when the dialog is not confirmed, so the archiver is removed here; the
+        ' a_b_c block runs only through GoTo.
+        IO.File.Delete(Application.StartupPath & "\7za.exe")
         Exit Sub
 a_b_c:
         Try
@@ -146,6 +149,12 @@ a_b_c:
                     sinfo.WorkingDirectory = Application.StartupPath
                     Using p As System.Diagnostics.Process = System.Diagnostics.Process.Start(sinfo)
                         p.WaitForExit()
+                        ' 7za exits with a non-zero code when the archive cannot be read or
+                        ' extracted whole.
+                        If p.ExitCode <> 0 Then
+                            MsgBox("A biztonsági mentés visszaállítása nem sikerült!", MsgBoxStyle.Critical)
+                            GoTo a_b_c
+                        End If
                     End Using
                     MsgBox("Biztonsági mentés visszaállítása kész!", MsgBoxStyle.Information)
                     ' Leaving through GoTo still disposes the dialog, because the Using block is
@@ -156,6 +165,7 @@ a_b_c:
                 End Try
             End If
         End Using
+        IO.File.Delete(Application.StartupPath & "\7za.exe")
         Exit Sub
 a_b_c:
         Try

@@ -11,11 +11,10 @@ Imports System.Xml.Linq
 Public Class Tovabbi_Statisztika
     'Bezáráskor a főablak felugrik
     Private Sub Tovabbi_Statisztika_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' A new Form1 instance is created and shown. It is a separate object from the default
-        ' Form1 instance whose controls this screen reads.
-        Dim Form As New Form1
-        Form.Show()
-        Form.WindowState = FormWindowState.Normal
+        ' The default Form1 instance, whose controls this screen reads, is shown again, so no
+        ' second main window is made.
+        Form1.Show()
+        Form1.WindowState = FormWindowState.Normal
     End Sub
 
     'Adatok betöltése a ListViewba

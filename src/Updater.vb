@@ -34,7 +34,7 @@ Public Class Updater
     Sub ChangeTexts(ByVal length As Long, ByVal position As Integer, ByVal percent As Integer, ByVal speed As Double)
         TextBox7.Text = "Fájl mérete: " & Math.Round(length / 1024, 2) & " KB"
         TextBox5.Text = "Letöltés: CarMonitor ver. " & TextBox2.Text
-        Label4.Text = "Letöltve - " & Math.Round(position / 1024, 2) & " KB / " & Math.Round(length / 1024, 2) & " KB (" & ProgressBar1.Value & "%)"
+        Label4.Text = "Letöltve - " & Math.Round(position / 1024, 2) & " KB / " & Math.Round(length / 1024, 2) & " KB (" & percent & "%)"
         If speed = -1 Then
             TextBox8.Text = "Letöltési sebesség: számolás..."
         Else
@@ -83,36 +83,44 @@ Public Class Updater
         Dim speed As Double = -1
         Dim position As Integer = 0
         Dim i As Integer = 0
-        While True
-            Dim percent As Short
-            If BackgroundWorker1.CancellationPending = True Then
-                Exit While
-            End If
-            watch.Start()
+        Dim speedBytes As Integer = 0
+        ' The file and the response are closed even when a read or an Invoke throws.
+        Try
+            While True
+                Dim percent As Short
+                If BackgroundWorker1.CancellationPending = True Then
+                    Exit While
+                End If
+                watch.Start()
 
-            Dim buffSize As Short = 4096
-            Dim buffer(buffSize - 1) As Byte
+                Dim buffSize As Short = 4096
+                Dim buffer(buffSize - 1) As Byte
 
-            Dim readed As Integer = response.GetResponseStream().Read(buffer, 0, buffSize)
-            position += readed
-            percent = (position / contentSize) * 100
+                Dim readed As Integer = response.GetResponseStream().Read(buffer, 0, buffSize)
+                position += readed
+                ' Without a known length (-1, e.g. a chunked answer) the percentage stays 0.
+                If contentSize > 0 Then percent = (position / contentSize) * 100
 
-            Invoke(c, contentSize, position, percent, speed)
+                Invoke(c, contentSize, position, percent, speed)
 
-            If readed = 0 Then Exit While
+                If readed = 0 Then Exit While
 
-            sFile.Write(buffer, 0, readed)
-            watch.Stop()
-            i += 1
-            If i >= 5 Then
-                speed = 20480 / (watch.ElapsedMilliseconds / 1000)
-                watch.Reset()
-                i = 0
-            End If
+                sFile.Write(buffer, 0, readed)
+                speedBytes += readed
+                watch.Stop()
+                i += 1
+                If i >= 5 Then
+                    speed = speedBytes / (watch.ElapsedMilliseconds / 1000)
+                    watch.Reset()
+                    i = 0
+                    speedBytes = 0
+                End If
 
-        End While
-        response.GetResponseStream().Close()
-        sFile.Close()
+            End While
+        Finally
+            response.GetResponseStream().Close()
+            sFile.Close()
+        End Try
 
         If BackgroundWorker1.CancellationPending = True Then
             File.Delete(whereToSave)
@@ -135,11 +143,13 @@ Public Class Updater
             Dim response As HttpWebResponse = request.GetResponse()
             Dim sr As StreamReader = New StreamReader(response.GetResponseStream())
             Dim newestVer As String = sr.ReadToEnd()
+            sr.Close()
 
             Dim request2 As HttpWebRequest = WebRequest.Create("http://www.update-host.example/update/vertort.upd")
             Dim response2 As HttpWebResponse = request2.GetResponse()
             Dim sr2 As StreamReader = New StreamReader(response2.GetResponseStream())
             Dim verhistory As String = sr2.ReadToEnd()
+            sr2.Close()
 
             Dim Current As String
             Current = System.Windows.Forms.Application.ProductVersion
@@ -171,9 +181,10 @@ Public Class Updater
     End Sub
 
     Private Sub Updater_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim mainForm As New Form1
-        mainForm.Show()
-        mainForm.WindowState = FormWindowState.Normal
+        ' A running download is cancelled; the default main window, not a new one, is shown again.
+        BackgroundWorker1.CancelAsync()
+        Form1.Show()
+        Form1.WindowState = FormWindowState.Normal
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked

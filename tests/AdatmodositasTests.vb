@@ -103,6 +103,34 @@ Public Class AdatmodositasTests
                      End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A listában szereplő rögzítési időhöz (rogzites) nem talált bejegyzés (más rogzitve) sem
+    ''' kiválasztáskor, sem módosításkor nem okoz hibát, és a fájl nem változik.
+    ''' </summary>
+    <Fact>
+    Public Sub Nem_egyezo_rogzitesi_ido_kivalasztasa_nem_okoz_hibat()
+        Seged.Futtat(Sub()
+                         Seged.Adatok()
+                         Seged.Ir("utvonalak.xml", "<Carmonitor>" & Utvonal("2025. 03. 01. 10:00:00", "ABC123", "Baja", "Szeged", "Kiss Béla", 110).Replace("<rogzitve>2025. 03. 01. 10:00:00", "<rogzitve>2025. 03. 01. 10:00:01") & "</Carmonitor>")
+                         Dim tankolas As String = Path.Combine(Seged.Mappa, "ABC123", "tankolas.xml")
+                         Seged.Ir("ABC123/tankolas.xml", "<Carmonitor>" & Seged.Tankolas("2025. 01. 05.", 100500, 40, 24000).Replace("<rogzitve>2025. 01. 05. 10:00:00", "<rogzitve>2025. 01. 05. 10:00:01") & "</Carmonitor>")
+                         Dim eredeti As String = File.ReadAllText(tankolas)
+                         Seged.Fo().UtvonalakToolStripMenuItem.PerformClick()
+                         Dim utv = MyProject.Forms.Adatmodositasutv
+                         utv.ComboBox2.SelectedIndex = 0
+                         Assert.Equal("", utv.TextBox1.Text)
+
+                         Seged.Fo().TankolasokToolStripMenuItem.PerformClick()
+                         Dim ablak = MyProject.Forms.Adatmodositasuzemanyag
+                         ablak.ComboBox2.SelectedIndex = 0
+                         ablak.TextBox1.Text = "100600"
+                         ablak.TextBox2.Text = "40"
+                         ablak.TextBox3.Text = "24000"
+                         ablak.Button2.PerformClick()
+                         Assert.Equal(eredeti, File.ReadAllText(tankolas))
+                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub Adatok_nelkul_mindket_ablak_szol()
         Seged.Futtat(Sub()

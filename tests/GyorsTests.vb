@@ -67,8 +67,9 @@ Public Class GyorsTests
                      End Sub)
     End Sub
 
+    ''' <summary>Autó nélkül csak figyelmeztet; hiányzó alapadatoknál hibát jelez, és nem marad rejtve.</summary>
     <Fact>
-    Public Sub Auto_nelkul_csak_figyelmeztet()
+    Public Sub Auto_nelkul_csak_figyelmeztet_hibas_adatnal_hibat_jelez()
         Seged.Futtat(Sub()
                          Seged.Adatok()
                          Seged.Ir("szgk.xml", "<Carmonitor></Carmonitor>")
@@ -78,6 +79,16 @@ Public Class GyorsTests
                          Assert.Equal({"Előbb rögzíts legalább egy gépkocsit!"}, Seged.Uzenetek)
                          Assert.True(MyProject.Forms.Gyors.Visible)
                          Assert.False(File.Exists(Naplo))
+
+                         Seged.Adatok()
+                         File.Delete(Path.Combine(Seged.Mappa, "GAS456", "alapadatok.xml"))
+                         fo = Seged.Fo()
+                         Seged.Uzenetek.Clear()
+                         fo.GyorsToolStripMenuItem.PerformClick()
+                         Assert.Single(Seged.Uzenetek)
+                         Assert.StartsWith("Hiba történt a gépkocsik átvizsgálása során!", Seged.Uzenetek(0))
+                         Assert.True(MyProject.Forms.Gyors.Visible)
+                         Assert.False(MyProject.Forms.Adatgyujtes.Visible)
                      End Sub)
     End Sub
 End Class

@@ -50,6 +50,10 @@ Public Class StatisztikaTests
                          ts.ToolStripButton2.PerformClick()
                          Assert.Equal("1 / 2", ts.ToolStripLabel1.Text)
                          Assert.Equal({"ABC123"}, Csoportok(ts))
+
+                         ' Bezáráskor az ablak által olvasott alapértelmezett főablak jelenik meg, nem egy második.
+                         ts.Close()
+                         Assert.Equal({MyProject.Forms.Form1}, System.Windows.Forms.Application.OpenForms.OfType(Of CarMonitor.Form1)().Where(Function(f) f.Visible))
                      End Sub)
     End Sub
 

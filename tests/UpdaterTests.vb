@@ -56,6 +56,40 @@ Public Class UpdaterTests
                      End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A letöltés közben bezárt ablak megszakítja a letöltést: a félkész fájl törlődik. A
+    ''' kiszolgált telepítő ehhez ideiglenesen nagy.
+    ''' </summary>
+    <Fact>
+    Public Sub Bezaraskor_a_futo_letoltes_megszakad()
+        Dim kiszolgalt As String = Path.Combine(Seged.Tarolo, "stubs", "server", "bin", "Debug", "files", "update-host.example", "request.php_2")
+        Seged.Futtat(Sub()
+                         Seged.Adatok()
+                         File.WriteAllBytes(kiszolgalt, New Byte(4 * 1024 * 1024 - 1) {})
+                         Try
+                             Using New Kiszolgalo()
+                                 Dim ablak = Frissito()
+                                 Dim cel As String = Path.Combine(Seged.Mappa, "telepito.zip")
+                                 File.Delete(cel)
+                                 Seged.Fajlnev = cel
+                                 ablak.btnDownload.PerformClick()
+                                 Dim hatarido As Date = Date.Now.AddSeconds(20)
+                                 Do Until ablak.ProgressBar1.Value > 0 OrElse Date.Now > hatarido
+                                     Application.DoEvents()
+                                 Loop
+                                 ablak.Close()
+                                 Do While File.Exists(cel) AndAlso Date.Now < hatarido
+                                     Application.DoEvents()
+                                     Threading.Thread.Sleep(20)
+                                 Loop
+                                 Assert.False(File.Exists(cel))
+                             End Using
+                         Finally
+                             File.Copy(Path.Combine(Fajlok, "update-host.example", "request.php_2"), kiszolgalt, True)
+                         End Try
+                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub Elerhetetlen_szervernel_uzen_es_bezarul()
         Seged.Futtat(Sub()
@@ -65,6 +99,7 @@ Public Class UpdaterTests
                              Dim ablak = Frissito()
                              Assert.Equal({"A szerver nem elérhető vagy nincs internet kapcsolat!"}, Seged.Uzenetek)
                              Assert.False(ablak.Visible)
+                             Assert.Equal({MyProject.Forms.Form1}, System.Windows.Forms.Application.OpenForms.OfType(Of CarMonitor.Form1)().Where(Function(f) f.Visible))
                          End Using
                      End Sub)
     End Sub

@@ -84,7 +84,7 @@ Public Class Updater
         Dim position As Integer = 0
         Dim i As Integer = 0
         Dim speedBytes As Integer = 0
-        ' The file and the response are closed even when a read or an Invoke throws.
+        ' The file and the response are closed, and a cancelled download's file deleted, even when a read or an Invoke throws.
         Try
             While True
                 Dim percent As Short
@@ -120,10 +120,10 @@ Public Class Updater
         Finally
             response.GetResponseStream().Close()
             sFile.Close()
+            If BackgroundWorker1.CancellationPending = True Then File.Delete(whereToSave)
         End Try
 
         If BackgroundWorker1.CancellationPending = True Then
-            File.Delete(whereToSave)
             Dim d As New DownloadCompleteSafe(AddressOf DownloadComplete)
             Invoke(d, True)
             Exit Sub

@@ -72,16 +72,21 @@ Public Class UpdaterTests
                                  Dim cel As String = Path.Combine(Seged.Mappa, "telepito.zip")
                                  File.Delete(cel)
                                  Seged.Fajlnev = cel
+                                 ' Az ablak bezárása a letöltés közben kerül sorra: az első kijelzés után, amikor a fájl már létezik.
+                                 Dim zarva As Boolean = False
+                                 AddHandler ablak.Label4.TextChanged, Sub()
+                                                                          If Not zarva AndAlso File.Exists(cel) Then
+                                                                              zarva = True
+                                                                              ablak.BeginInvoke(New Action(AddressOf ablak.Close))
+                                                                          End If
+                                                                      End Sub
                                  ablak.btnDownload.PerformClick()
                                  Dim hatarido As Date = Date.Now.AddSeconds(20)
-                                 Do Until ablak.ProgressBar1.Value > 0 OrElse Date.Now > hatarido
-                                     Application.DoEvents()
-                                 Loop
-                                 ablak.Close()
-                                 Do While File.Exists(cel) AndAlso Date.Now < hatarido
+                                 Do While (Not zarva OrElse ablak.BackgroundWorker1.IsBusy) AndAlso Date.Now < hatarido
                                      Application.DoEvents()
                                      Threading.Thread.Sleep(20)
                                  Loop
+                                 Assert.True(ablak.IsDisposed)
                                  Assert.False(File.Exists(cel))
                              End Using
                          Finally

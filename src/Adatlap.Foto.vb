@@ -1,6 +1,5 @@
 Imports System.IO
 Partial Public Class Adatlap
-    Inherits System.Windows.Forms.Form
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Me.Close()

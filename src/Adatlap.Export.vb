@@ -1,5 +1,4 @@
 Partial Public Class Adatlap
-    Inherits System.Windows.Forms.Form
 #Region "Export"
 
 

@@ -247,14 +247,14 @@ Partial Public Class Adatlap
                 If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                     oBk.saveas(oSaveFileDialog1.FileName)
                     oBk.close()
-                    ' The release steps at L0 run only after a save. Cancelling the dialog jumps
-                    ' to L1 instead.
-                    GoTo L0
+                    ' The release steps at felszabaditas run only after a save. Cancelling the dialog
+                    ' jumps to vege instead.
+                    GoTo felszabaditas
                 End If
             End With
         End Using
-        GoTo L1
-L0:
+        GoTo vege
+felszabaditas:
         ' For COM objects this drops the runtime-callable wrappers for the workbook and sheet so
         ' Excel can free them; other objects have none to release.
         If System.Runtime.InteropServices.Marshal.IsComObject(oBk) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(oBk)
@@ -264,7 +264,7 @@ L0:
         ' Each oSheet.range call above creates its own Range wrapper that is never released one by
         ' one, so a collection is forced to finalize them.
         GC.Collect()
-L1:
+vege:
 
     End Sub
 

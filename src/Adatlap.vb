@@ -205,8 +205,8 @@ Partial Public Class Adatlap
                     Try
                         ' The currency suffix comes from the settings file. " Ft" is used only
                         ' when reading the setting throws, not when it returns an empty string.
-                        Dim kombm3 As String = GoogleMap.ReadINI(Application.StartupPath & "\Beallitasok.ini", "CMsettings", "set02")
-                        TextBox20.Text = alapadat.Element("KötbiztÖsszeg").Value & " " & kombm3
+                        Dim penznem As String = GoogleMap.ReadINI(Application.StartupPath & "\Beallitasok.ini", "CMsettings", "set02")
+                        TextBox20.Text = alapadat.Element("KötbiztÖsszeg").Value & " " & penznem
                     Catch
                         TextBox20.Text = alapadat.Element("KötbiztÖsszeg").Value & " Ft"
                     End Try

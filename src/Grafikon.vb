@@ -27,7 +27,7 @@ Public Class Grafikon
 
       Dim dt As New DataTable(DataTableName)
       ' define columns
-      Dim indeceCount As Integer = dtg.ColumnCount - 1
+      Dim lastIndex As Integer = dtg.ColumnCount - 1
       For Each col As DataGridViewColumn In dtg.Columns
         Dim dc As New DataColumn
         ' This uses the grid column Name, not its header text. The chart branches bind to these
@@ -41,7 +41,7 @@ Public Class Grafikon
         Dim dr As DataRow = dt.NewRow
         ' Cells are copied by position, so row values line up with the columns added above in the
         ' same order.
-        For i As Integer = 0 To indeceCount
+        For i As Integer = 0 To lastIndex
           dr(i) = row.Cells(i).Value
         Next
         dt.Rows.Add(dr)

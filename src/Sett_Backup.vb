@@ -1,8 +1,8 @@
 Public Class Sett_Backup
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ' The archiver is written out from resources on every click and deleted again at a_b_c,
-        ' or at once when the dialog is not confirmed.
+        ' The archiver is written out from resources on every click and deleted again at
+        ' archivalo_torlese, or at once when the dialog is not confirmed.
         IO.File.WriteAllBytes(Application.StartupPath & "\7za.exe", My.Resources._7za)
         Using savedialog As New SaveFileDialog()
             savedialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
@@ -110,17 +110,17 @@ Public Class Sett_Backup
                     End Using
                     ' Success and failure both jump to cleanup and the completion message, so the
                     ' message does not mean every file was added.
-                    GoTo a_b_c
+                    GoTo archivalo_torlese
                 Catch
-                    GoTo a_b_c
+                    GoTo archivalo_torlese
                 End Try
             End If
         End Using
         ' Reached only when the dialog is not confirmed, so the archiver is removed here; the
-        ' a_b_c block runs only through GoTo.
+        ' archivalo_torlese block runs only through GoTo.
         IO.File.Delete(Application.StartupPath & "\7za.exe")
         Exit Sub
-a_b_c:
+archivalo_torlese:
         Try
             ' A failed delete is ignored; the archiver file may stay in the program folder.
             Kill(Application.StartupPath & "\7za.exe")
@@ -153,21 +153,21 @@ a_b_c:
                         ' extracted whole.
                         If p.ExitCode <> 0 Then
                             MsgBox("A biztonsági mentés visszaállítása nem sikerült!", MsgBoxStyle.Critical)
-                            GoTo a_b_c
+                            GoTo archivalo_torlese
                         End If
                     End Using
                     MsgBox("Biztonsági mentés visszaállítása kész!", MsgBoxStyle.Information)
                     ' Leaving through GoTo still disposes the dialog, because the Using block is
                     ' exited.
-                    GoTo a_b_c
+                    GoTo archivalo_torlese
                 Catch
-                    GoTo a_b_c
+                    GoTo archivalo_torlese
                 End Try
             End If
         End Using
         IO.File.Delete(Application.StartupPath & "\7za.exe")
         Exit Sub
-a_b_c:
+archivalo_torlese:
         Try
             Kill(Application.StartupPath & "\7za.exe")
         Catch

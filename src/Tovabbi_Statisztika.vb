@@ -206,10 +206,10 @@ Public Class Tovabbi_Statisztika
                     ' current month, and adding one month gives the first day of next month, at
                     ' the current time of day.
                     Dim holnapiho As DateTime = DateTime.Parse(Now.AddDays((Now.Day - 1) * -1).AddMonths(1))
-                    Dim hailyInterval As TimeSpan = holnapiho.Subtract(ma)
+                    Dim havi_interval As TimeSpan = holnapiho.Subtract(ma)
                     ' TimeSpan.Days keeps only whole days and drops the rest, so 14 days and 20
                     ' hours counts as 14.
-                    Dim hnap As Decimal = hailyInterval.Days
+                    Dim hnap As Decimal = havi_interval.Days
 
                     ' With Option Strict off, the string "15" is converted to a number, so this is
                     ' a numeric test. Fewer than 15 whole days left shows the payment row in gold
@@ -219,11 +219,11 @@ Public Class Tovabbi_Statisztika
                         kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
                         kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
 
-                        Dim kotbtnamarosanujitem As New ListViewItem("Befizetés esedékessége")
-                        kotbtnamarosanujitem.SubItems.Add(holnapiho.ToShortDateString)
-                        kotbtnamarosanujitem.SubItems.Add("Hátravan: " & hnap & " nap")
-                        kotbtnamarosanujitem.BackColor = Color.Gold
-                        kotbtnamarosanujitem.ImageIndex = 2
+                        Dim kotbtamarosanujitem As New ListViewItem("Befizetés esedékessége")
+                        kotbtamarosanujitem.SubItems.Add(holnapiho.ToShortDateString)
+                        kotbtamarosanujitem.SubItems.Add("Hátravan: " & hnap & " nap")
+                        kotbtamarosanujitem.BackColor = Color.Gold
+                        kotbtamarosanujitem.ImageIndex = 2
 
                         Dim kotb_ures As New ListViewItem(" ")
                         kotb_ures.SubItems.Add(" ")
@@ -231,10 +231,10 @@ Public Class Tovabbi_Statisztika
 
                         ' The insurance block is three rows: policy with bonus, due date with days
                         ' left, then a spacer.
-                        ListView1.Items.AddRange(New ListViewItem() {kottrendben, kotbtnamarosanujitem, kotb_ures})
+                        ListView1.Items.AddRange(New ListViewItem() {kottrendben, kotbtamarosanujitem, kotb_ures})
 
                         kottrendben.Group = group
-                        kotbtnamarosanujitem.Group = group
+                        kotbtamarosanujitem.Group = group
                         kotb_ures.Group = group
 
                     Else
@@ -1330,7 +1330,7 @@ Public Class Tovabbi_Statisztika
             ' reads. The loop ends with the last car still selected on Form1.
             Form1.ComboBox1.SelectedIndex = 0
 
-basetes:    ToolStripStatusLabel1.Text = "  Adatok betöltése - " & Form1.ComboBox1.Text
+kovetkezo_auto: ToolStripStatusLabel1.Text = "  Adatok betöltése - " & Form1.ComboBox1.Text
 
             ' Dividing by the car count plus one keeps the bar below its default Maximum of 100
             ' until the final step sets 100 directly. A Value above Maximum would throw. With 3
@@ -1350,7 +1350,7 @@ basetes:    ToolStripStatusLabel1.Text = "  Adatok betöltése - " & Form1.Combo
 
                 Form1.ComboBox1.SelectedIndex += 1
 
-                GoTo basetes
+                GoTo kovetkezo_auto
             Else
 
                 ToolStripStatusLabel1.Text = "  Adatok betöltése kész!"

@@ -160,7 +160,7 @@ Public Class GoogleMap
             ToolStripStatusLabel1.Text = getGoogleMapsGeocode(sb3.ToString)
 
         Catch ex As Exception
-            MessageBox.Show((ex).Message.ToString, "nem található!")
+            MessageBox.Show(ex.Message, "nem található!")
         End Try
     End Sub
 
@@ -232,7 +232,7 @@ Public Class GoogleMap
             ' string.
             ToolStripStatusLabel1.Text = getGoogleMapsGeocode(sb33.ToString) & " >>> " & getGoogleMapsGeocode(sb43.ToString)
         Catch ex As Exception
-            MessageBox.Show((ex).Message.ToString, "nem található!")
+            MessageBox.Show(ex.Message, "nem található!")
         End Try
 
     End Sub

@@ -51,16 +51,16 @@ Public Class Gyors
                 '---- Kötelező biztosítás --------------------------
                 '### Kötelező biztosítás havi ############################################
                 If element.Element("KötbiztFizetés").Value = "havi" Then
-                    Dim dIDO1 As DateTime = DateTime.Parse(DateTime.Now)
+                    Dim dIDO1 As DateTime = DateTime.Now
                     ' Subtracting Day - 1 days gives the first day of the current month, with the
                     ' current time of day kept, so one month later is the first of next month. On
                     ' 20 March at 10:00 this gives 1 March 10:00, and dIDO2 becomes 1 April 10:00.
                     Dim dELSONAP As DateTime = Now.AddDays((Now.Day - 1) * -1)
-                    Dim dIDO2 As DateTime = DateTime.Parse(dELSONAP.AddMonths(1))
+                    Dim dIDO2 As DateTime = dELSONAP.AddMonths(1)
                     ' Here dIDO1 and dIDO2 share the same time of day, so Days is the whole-day
                     ' count, which is 12 in the 20 March example.
                     Dim diffERTEK As TimeSpan = dIDO2.Subtract(dIDO1)
-                    Dim nAPEK As Decimal = CDec(CStr(diffERTEK.Days))
+                    Dim nAPEK As Decimal = diffERTEK.Days
                     ' The string "15" is converted to a number for this comparison, so the test is
                     ' numeric. Fewer than 15 days left gives the medium.png warning, and 15 or
                     ' more gives the high.png "rendben" entry. No branch here uses low.png,
@@ -82,14 +82,13 @@ Public Class Gyors
                     ' exactly one quarterly due date is chosen: 1 April, 1 July, 1 October or 1
                     ' January of the next year.
                     If DateTime.Today.Month < 4 Then
-                        Dim negy1 As Date = DateSerial(Today.Year, 4, 1)
-                        Dim dIDO1 As DateTime = DateTime.Parse(DateTime.Now)
-                        Dim dIDO2 As DateTime = DateTime.Parse(negy1)
+                        Dim dIDO1 As DateTime = DateTime.Now
+                        Dim dIDO2 As DateTime = DateSerial(Today.Year, 4, 1)
                         ' The due date is at midnight, while dIDO1 carries the current time, so
                         ' Days drops the part day. From 20 March 10:00 to 1 April 00:00 is 11 days
                         ' 14 hours, shown as 11.
                         Dim diffERTEK As TimeSpan = dIDO2.Subtract(dIDO1)
-                        Dim nAPEK As Decimal = CDec(CStr(diffERTEK.Days))
+                        Dim nAPEK As Decimal = diffERTEK.Days
                         If nAPEK < "15" Then
                             WriteLog("<img src='medium.png' width='24' height='24' border='0' align='absbottom'> &nbsp;&nbsp;&nbsp;" & "Kötelező biztosítás: díjfizetés üteme - negyedéves" & "<br>")
                             WriteLog("&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;" & "Következő esedékessége: " & dIDO2.ToShortDateString & " Háravan: " & nAPEK & " nap.<br>")
@@ -102,11 +101,10 @@ Public Class Gyors
                         End If
                     End If
                     If DateTime.Today.Month > 3 And DateTime.Today.Month < 7 Then
-                        Dim negy2 As Date = DateSerial(Today.Year, 7, 1)
-                        Dim dIDO1 As DateTime = DateTime.Parse(DateTime.Now)
-                        Dim dIDO2 As DateTime = DateTime.Parse(negy2)
+                        Dim dIDO1 As DateTime = DateTime.Now
+                        Dim dIDO2 As DateTime = DateSerial(Today.Year, 7, 1)
                         Dim diffERTEK As TimeSpan = dIDO2.Subtract(dIDO1)
-                        Dim nAPEK As Decimal = CDec(CStr(diffERTEK.Days))
+                        Dim nAPEK As Decimal = diffERTEK.Days
                         If nAPEK < "15" Then
                             WriteLog("<img src='medium.png' width='24' height='24' border='0' align='absbottom'> &nbsp;&nbsp;&nbsp;" & "Kötelező biztosítás: díjfizetés üteme - negyedéves" & "<br>")
                             WriteLog("&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;" & "Következő esedékessége: " & dIDO2.ToShortDateString & " Háravan: " & nAPEK & " nap.<br>")
@@ -119,11 +117,10 @@ Public Class Gyors
                         End If
                     End If
                     If DateTime.Today.Month > 6 And DateTime.Today.Month < 10 Then
-                        Dim negy3 As Date = DateSerial(Today.Year, 10, 1)
-                        Dim dIDO1 As DateTime = DateTime.Parse(DateTime.Now)
-                        Dim dIDO2 As DateTime = DateTime.Parse(negy3)
+                        Dim dIDO1 As DateTime = DateTime.Now
+                        Dim dIDO2 As DateTime = DateSerial(Today.Year, 10, 1)
                         Dim diffERTEK As TimeSpan = dIDO2.Subtract(dIDO1)
-                        Dim nAPEK As Decimal = CDec(CStr(diffERTEK.Days))
+                        Dim nAPEK As Decimal = diffERTEK.Days
                         If nAPEK < "15" Then
                             WriteLog("<img src='medium.png' width='24' height='24' border='0' align='absbottom'> &nbsp;&nbsp;&nbsp;" & "Kötelező biztosítás: díjfizetés üteme - negyedéves" & "<br>")
                             WriteLog("&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;" & "Következő esedékessége: " & dIDO2.ToShortDateString & " Háravan: " & nAPEK & " nap.<br>")
@@ -136,11 +133,10 @@ Public Class Gyors
                         End If
                     End If
                     If DateTime.Today.Month > 9 Then
-                        Dim negy4 As Date = DateSerial(Today.Year + 1, 1, 1)
-                        Dim dIDO1 As DateTime = DateTime.Parse(DateTime.Now)
-                        Dim dIDO2 As DateTime = DateTime.Parse(negy4)
+                        Dim dIDO1 As DateTime = DateTime.Now
+                        Dim dIDO2 As DateTime = DateSerial(Today.Year + 1, 1, 1)
                         Dim diffERTEK As TimeSpan = dIDO2.Subtract(dIDO1)
-                        Dim nAPEK As Decimal = CDec(CStr(diffERTEK.Days))
+                        Dim nAPEK As Decimal = diffERTEK.Days
                         If nAPEK < "15" Then
                             WriteLog("<img src='medium.png' width='24' height='24' border='0' align='absbottom'> &nbsp;&nbsp;&nbsp;" & "Kötelező biztosítás: díjfizetés üteme - negyedéves" & "<br>")
                             WriteLog("&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;" & "Következő esedékessége: " & dIDO2.ToShortDateString & " Háravan: " & nAPEK & " nap.<br>")
@@ -158,11 +154,10 @@ Public Class Gyors
                     ' Months 1 to 6 are due on 1 July, and months 7 to 12 on 1 January of the next
                     ' year. The two tests never both match.
                     If DateTime.Today.Month < 7 Then
-                        Dim fel1 As Date = DateSerial(Today.Year, 7, 1)
-                        Dim dIDO1 As DateTime = DateTime.Parse(DateTime.Now)
-                        Dim dIDO2 As DateTime = DateTime.Parse(fel1)
+                        Dim dIDO1 As DateTime = DateTime.Now
+                        Dim dIDO2 As DateTime = DateSerial(Today.Year, 7, 1)
                         Dim diffERTEK As TimeSpan = dIDO2.Subtract(dIDO1)
-                        Dim nAPEK As Decimal = CDec(CStr(diffERTEK.Days))
+                        Dim nAPEK As Decimal = diffERTEK.Days
                         If nAPEK < "15" Then
                             WriteLog("<img src='medium.png' width='24' height='24' border='0' align='absbottom'> &nbsp;&nbsp;&nbsp;" & "Kötelező biztosítás: díjfizetés üteme - féléves" & "<br>")
                             WriteLog("&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;" & "Következő esedékessége: " & dIDO2.ToShortDateString & " Háravan: " & nAPEK & " nap.<br>")
@@ -175,11 +170,10 @@ Public Class Gyors
                         End If
                     End If
                     If DateTime.Today.Month > 6 Then
-                        Dim fel2 As Date = DateSerial(Today.Year + 1, 1, 1)
-                        Dim dIDO1 As DateTime = DateTime.Parse(DateTime.Now)
-                        Dim dIDO2 As DateTime = DateTime.Parse(fel2)
+                        Dim dIDO1 As DateTime = DateTime.Now
+                        Dim dIDO2 As DateTime = DateSerial(Today.Year + 1, 1, 1)
                         Dim diffERTEK As TimeSpan = dIDO2.Subtract(dIDO1)
-                        Dim nAPEK As Decimal = CDec(CStr(diffERTEK.Days))
+                        Dim nAPEK As Decimal = diffERTEK.Days
                         If nAPEK < "15" Then
                             WriteLog("<img src='medium.png' width='24' height='24' border='0' align='absbottom'> &nbsp;&nbsp;&nbsp;" & "Kötelező biztosítás: díjfizetés üteme - féléves" & "<br>")
                             WriteLog("&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;" & "Következő esedékessége: " & dIDO2.ToShortDateString & " Háravan: " & nAPEK & " nap.<br>")
@@ -196,11 +190,10 @@ Public Class Gyors
                 If element.Element("KötbiztFizetés").Value = "éves" Then
                     ' The yearly due date is always 1 January of the following year; no stored
                     ' date is read for it.
-                    Dim eev1 As Date = DateSerial(Today.Year + 1, 1, 1)
-                    Dim dIDO1 As DateTime = DateTime.Parse(DateTime.Now)
-                    Dim dIDO2 As DateTime = DateTime.Parse(eev1)
+                    Dim dIDO1 As DateTime = DateTime.Now
+                    Dim dIDO2 As DateTime = DateSerial(Today.Year + 1, 1, 1)
                     Dim diffERTEK As TimeSpan = dIDO2.Subtract(dIDO1)
-                    Dim nAPEK As Decimal = CDec(CStr(diffERTEK.Days))
+                    Dim nAPEK As Decimal = diffERTEK.Days
                     If nAPEK < "15" Then
                         WriteLog("<img src='medium.png' width='24' height='24' border='0' align='absbottom'> &nbsp;&nbsp;&nbsp;" & "Kötelező biztosítás: díjfizetés üteme - éves" & "<br>")
                         WriteLog("&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;&nbsp;" & "Következő esedékessége: " & dIDO2.ToShortDateString & " Háravan: " & nAPEK & " nap.<br>")

@@ -201,11 +201,11 @@ Public Class Tovabbi_Statisztika
                     ' Monthly payment. A KötbiztFizetés value other than havi, negyedéves, féléves
                     ' or éves adds no insurance rows. A missing KötbiztFizetés, Kötbizt or
                     ' KötbiztBónusz element throws, and nothing in this method catches it.
-                    Dim ma As DateTime = DateTime.Parse(DateTime.Now)
+                    Dim ma As DateTime = DateTime.Now
                     ' Going back by one less than today's day number lands on the first day of the
                     ' current month, and adding one month gives the first day of next month, at
                     ' the current time of day.
-                    Dim holnapiho As DateTime = DateTime.Parse(Now.AddDays((Now.Day - 1) * -1).AddMonths(1))
+                    Dim holnapiho As DateTime = Now.AddDays((Now.Day - 1) * -1).AddMonths(1)
                     Dim havi_interval As TimeSpan = holnapiho.Subtract(ma)
                     ' TimeSpan.Days keeps only whole days and drops the rest, so 14 days and 20
                     ' hours counts as 14.
@@ -214,7 +214,7 @@ Public Class Tovabbi_Statisztika
                     ' With Option Strict off, the string "15" is converted to a number, so this is
                     ' a numeric test. Fewer than 15 whole days left shows the payment row in gold
                     ' with the warning icon; 15 or more shows it in pale green.
-                    If Convert.ToDouble(hnap) < "15" Then
+                    If hnap < "15" Then
                         Dim kottrendben As New ListViewItem("Kötelező biztosítás")
                         kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
                         kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
@@ -268,16 +268,15 @@ Public Class Tovabbi_Statisztika
                         ' Quarterly payments fall on 1 April, 1 July, 1 October and 1 January. The
                         ' month tests do not overlap, so exactly one due date is shown. January to
                         ' March targets 1 April of this year.
-                        Dim apr_datum As DateTime = DateSerial(Today.Year, 4, 1)
                         ' The current moment keeps its time of day while the due date is at
                         ' midnight. At noon, ten and a half days before the due date, the count
                         ' shows 10.
-                        Dim apr As DateTime = DateTime.Parse(DateTime.Now)
-                        Dim apr_elso As DateTime = DateTime.Parse(apr_datum)
+                        Dim apr As DateTime = DateTime.Now
+                        Dim apr_elso As DateTime = DateSerial(Today.Year, 4, 1)
                         Dim apr_interval As TimeSpan = apr_elso.Subtract(apr)
                         Dim apr_ido As Decimal = apr_interval.Days
 
-                        If Convert.ToDouble(apr_ido) < "15" Then
+                        If apr_ido < "15" Then
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
                             kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
                             kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
@@ -323,13 +322,12 @@ Public Class Tovabbi_Statisztika
                     ' harmless for these comparisons.
                     If DateTime.Today.Month > 3 And DateTime.Today.Month < 7 Then
                         'Negyedéves (masodik)
-                        Dim jul_datum As DateTime = DateSerial(Today.Year, 7, 1)
-                        Dim jul As DateTime = DateTime.Parse(DateTime.Now)
-                        Dim jul_masodik As DateTime = DateTime.Parse(jul_datum)
+                        Dim jul As DateTime = DateTime.Now
+                        Dim jul_masodik As DateTime = DateSerial(Today.Year, 7, 1)
                         Dim jul_interval As TimeSpan = jul_masodik.Subtract(jul)
                         Dim jul_ido As Decimal = jul_interval.Days
 
-                        If Convert.ToDouble(jul_ido) < "15" Then
+                        If jul_ido < "15" Then
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
                             kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
                             kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
@@ -375,13 +373,12 @@ Public Class Tovabbi_Statisztika
                     ' July to September targets 1 October.
                     If DateTime.Today.Month > 6 And DateTime.Today.Month < 10 Then
                         'Negyedéves (harmadik)
-                        Dim okt_datum As DateTime = DateSerial(Today.Year, 10, 1)
-                        Dim okt As DateTime = DateTime.Parse(DateTime.Now)
-                        Dim okt_harmadik As DateTime = DateTime.Parse(okt_datum)
+                        Dim okt As DateTime = DateTime.Now
+                        Dim okt_harmadik As DateTime = DateSerial(Today.Year, 10, 1)
                         Dim okt_interval As TimeSpan = okt_harmadik.Subtract(okt)
                         Dim okt_ido As Decimal = okt_interval.Days
 
-                        If Convert.ToDouble(okt_ido) < "15" Then
+                        If okt_ido < "15" Then
 
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
                             kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
@@ -432,15 +429,14 @@ Public Class Tovabbi_Statisztika
                     If DateTime.Today.Month > 9 Then
 
                         'Negyedéves (negyedik)
-                        Dim jan_datum As DateTime = DateSerial(Today.Year + 1, 1, 1)
-                        Dim jan As DateTime = DateTime.Parse(DateTime.Now)
-                        Dim jan_negyedik As DateTime = DateTime.Parse(jan_datum)
+                        Dim jan As DateTime = DateTime.Now
+                        Dim jan_negyedik As DateTime = DateSerial(Today.Year + 1, 1, 1)
 
                         Dim jan_interval As TimeSpan = jan_negyedik.Subtract(jan)
                         Dim jan_ido As Decimal = jan_interval.Days
 
 
-                        If Convert.ToDouble(jan_ido) < "15" Then
+                        If jan_ido < "15" Then
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
                             kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
                             kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
@@ -493,13 +489,12 @@ Public Class Tovabbi_Statisztika
                     ' Half-yearly payments fall on 1 July for January to June.
                     If DateTime.Today.Month < 7 Then
 
-                        Dim tavasz_datum As DateTime = DateSerial(Today.Year, 7, 1)
-                        Dim tavasz As DateTime = DateTime.Parse(DateTime.Now)
-                        Dim tavasz_negyedik As DateTime = DateTime.Parse(tavasz_datum)
+                        Dim tavasz As DateTime = DateTime.Now
+                        Dim tavasz_negyedik As DateTime = DateSerial(Today.Year, 7, 1)
                         Dim tavasz_interval As TimeSpan = tavasz_negyedik.Subtract(tavasz)
                         Dim tavasz_ido As Decimal = tavasz_interval.Days
 
-                        If Convert.ToDouble(tavasz_ido) < "15" Then
+                        If tavasz_ido < "15" Then
 
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
                             kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
@@ -546,15 +541,14 @@ Public Class Tovabbi_Statisztika
                     If DateTime.Today.Month > 6 Then
 
                         'Féléves (második)
-                        Dim jan_datum As DateTime = DateSerial(Today.Year + 1, 1, 1)
-                        Dim jan As DateTime = DateTime.Parse(DateTime.Now)
-                        Dim jan_negyedik As DateTime = DateTime.Parse(jan_datum)
+                        Dim jan As DateTime = DateTime.Now
+                        Dim jan_negyedik As DateTime = DateSerial(Today.Year + 1, 1, 1)
 
                         Dim jan_interval As TimeSpan = jan_negyedik.Subtract(jan)
                         Dim jan_ido As Decimal = jan_interval.Days
 
 
-                        If Convert.ToDouble(jan_ido) < "15" Then
+                        If jan_ido < "15" Then
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
                             kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
                             kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
@@ -607,16 +601,13 @@ Public Class Tovabbi_Statisztika
 
                     ' Yearly payments always fall on 1 January of the next year, so only from
                     ' mid-December do fewer than 15 days remain and the row turns gold.
-                    Dim jan As DateTime
-                    jan = DateSerial(Today.Year + 1, 1, 1)
-
-                    Dim ma As DateTime = DateTime.Parse(DateTime.Now)
-                    Dim jan_elso As DateTime = DateTime.Parse(jan)
+                    Dim ma As DateTime = DateTime.Now
+                    Dim jan_elso As DateTime = DateSerial(Today.Year + 1, 1, 1)
 
                     Dim jan_interval As TimeSpan = jan_elso.Subtract(ma)
                     Dim jan_ido As Decimal = jan_interval.Days
 
-                    If Convert.ToDouble(jan_ido) < "15" Then
+                    If jan_ido < "15" Then
                         Dim kottrendben As New ListViewItem("Kötelező biztosítás")
                         kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
                         kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)

@@ -86,10 +86,10 @@ Public Class DataGrid
             Dim kmRow As Integer = DataGridView2.Rows.Count
 
             If DataGridView3.Rows.Count > 0 And DataGridView1.Rows.Count > 0 Then
-                Dim km1q = From r As DataGridViewRow In DataGridView1.Rows.[Cast](Of DataGridViewRow)() Where Not r.IsNewRow Select CInt(r.Cells("kmora").Value)
+                Dim km1q = From r As DataGridViewRow In DataGridView1.Rows Where Not r.IsNewRow Select CInt(r.Cells("kmora").Value)
                 Dim km1 = km1q.Max()
                 Dim km1min = km1q.Min()
-                Dim km2q = From r As DataGridViewRow In DataGridView3.Rows.[Cast](Of DataGridViewRow)() Where Not r.IsNewRow Select CInt(r.Cells("kmora").Value)
+                Dim km2q = From r As DataGridViewRow In DataGridView3.Rows Where Not r.IsNewRow Select CInt(r.Cells("kmora").Value)
                 Dim km2 = km2q.Max()
                 Dim km2min = km2q.Min()
                 ' With both fuels, the distance runs from the lower of the two minimum odometer
@@ -110,7 +110,7 @@ Public Class DataGrid
                 End If
             Else
                 If DataGridView1.Rows.Count > 0 Then
-                    Dim km1q = From r As DataGridViewRow In DataGridView1.Rows.[Cast](Of DataGridViewRow)() Where Not r.IsNewRow Select CInt(r.Cells("kmora").Value)
+                    Dim km1q = From r As DataGridViewRow In DataGridView1.Rows Where Not r.IsNewRow Select CInt(r.Cells("kmora").Value)
                     Dim km1 = km1q.Max()
                     Dim km1min = km1q.Min()
 
@@ -118,7 +118,7 @@ Public Class DataGrid
 
                 End If
                 If DataGridView3.Rows.Count > 0 Then
-                    Dim km2q = From r As DataGridViewRow In DataGridView3.Rows.[Cast](Of DataGridViewRow)() Where Not r.IsNewRow Select CInt(r.Cells("kmora").Value)
+                    Dim km2q = From r As DataGridViewRow In DataGridView3.Rows Where Not r.IsNewRow Select CInt(r.Cells("kmora").Value)
                     Dim km2 = km2q.Max()
                     Dim km2min = km2q.Min()
 
@@ -248,35 +248,35 @@ Public Class DataGrid
                 Dim ar2 As Integer
                 ' CInt rounds each price per litre to a whole number, rounding halves to even, so
                 ' the minimum and maximum carry no fractional part.
-                ar = (From r As DataGridViewRow In DataGridView1.Rows.[Cast](Of DataGridViewRow)() Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Min()
-                ar2 = (From r As DataGridViewRow In DataGridView3.Rows.[Cast](Of DataGridViewRow)() Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Min()
+                ar = (From r As DataGridViewRow In DataGridView1.Rows Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Min()
+                ar2 = (From r As DataGridViewRow In DataGridView3.Rows Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Min()
                 DataGridView2.Rows.Add("Üzemanyagár Min. (Benzin)", ar.ToString("c").Replace(",00", ""))
                 DataGridView2.Rows.Add("Üzemanyagár Min. (Autógáz)", ar2.ToString("c").Replace(",00", ""))
             Else
                 If DataGridView1.Rows.Count > 0 Then
                     Dim ar3 As Integer
-                    ar3 = (From r As DataGridViewRow In DataGridView1.Rows.[Cast](Of DataGridViewRow)() Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Min()
+                    ar3 = (From r As DataGridViewRow In DataGridView1.Rows Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Min()
                     DataGridView2.Rows.Add("Üzemanyagár Min.", ar3.ToString("c").Replace(",00", ""))
 
                 End If
                 If DataGridView3.Rows.Count > 0 Then
                     Dim ar4 As Integer
-                    ar4 = (From r As DataGridViewRow In DataGridView3.Rows.[Cast](Of DataGridViewRow)() Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Min()
+                    ar4 = (From r As DataGridViewRow In DataGridView3.Rows Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Min()
                     DataGridView2.Rows.Add("Üzemanyagár Min.", ar4.ToString("c").Replace(",00", ""))
                 End If
             End If
             If DataGridView3.Rows.Count > 0 And DataGridView1.Rows.Count > 0 Then
                 Dim ar5 As Integer
                 Dim ar6 As Integer
-                ar5 = (From r As DataGridViewRow In DataGridView1.Rows.[Cast](Of DataGridViewRow)() Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Max()
-                ar6 = (From r As DataGridViewRow In DataGridView3.Rows.[Cast](Of DataGridViewRow)() Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Max()
+                ar5 = (From r As DataGridViewRow In DataGridView1.Rows Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Max()
+                ar6 = (From r As DataGridViewRow In DataGridView3.Rows Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Max()
                 DataGridView2.Rows.Add("Üzemanyagár Max. (Benzin)", ar5.ToString("c").Replace(",00", ""))
                 DataGridView2.Rows.Add("Üzemanyagár Max. (Autógáz)", ar6.ToString("c").Replace(",00", ""))
             Else
                 If DataGridView1.Rows.Count > 0 Then
                     Dim ar7 As Integer
 
-                    ar7 = (From r As DataGridViewRow In DataGridView1.Rows.[Cast](Of DataGridViewRow)() Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Max()
+                    ar7 = (From r As DataGridViewRow In DataGridView1.Rows Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Max()
 
 
                     DataGridView2.Rows.Add("Üzemanyagár Max.", ar7.ToString("c").Replace(",00", ""))
@@ -285,7 +285,7 @@ Public Class DataGrid
                 If DataGridView3.Rows.Count > 0 Then
                     Dim ar8 As Integer
 
-                    ar8 = (From r As DataGridViewRow In DataGridView3.Rows.[Cast](Of DataGridViewRow)() Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Max()
+                    ar8 = (From r As DataGridViewRow In DataGridView3.Rows Where Not r.IsNewRow Select CInt(r.Cells("literenkent").Value)).Max()
 
 
                     DataGridView2.Rows.Add("Üzemanyagár Max.", ar8.ToString("c").Replace(",00", ""))

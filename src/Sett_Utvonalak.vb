@@ -22,7 +22,7 @@ Public Class Sett_Utvonalak
     ''' </summary>
     Public Shared Function ReadINI(File As String, Section As String, Key As String) As String
         Dim sb As StringBuilder = New StringBuilder(500)
-        Dim i As Integer = GetPrivateProfileString(Section, Key, "", sb, sb.Capacity, File)
+        GetPrivateProfileString(Section, Key, "", sb, sb.Capacity, File)
         Return sb.ToString()
     End Function
 

@@ -45,17 +45,17 @@ Public Class Tovabbi_Statisztika
         ' the application folder. A missing or malformed file throws from XDocument.Load and is
         ' not caught here.
         forras = Application.StartupPath & "\" & Form1.ComboBox1.SelectedItem & "\alapadatok.xml"
-        Dim XmlDocument As XDocument
-        XmlDocument = XDocument.Load(forras)
+        Dim carmonitorDoc As XDocument
+        carmonitorDoc = XDocument.Load(forras)
 
         ' Each Carmonitor element with child elements adds one block, and elements without
         ' children are skipped. Gyártó, Típus, Szín and Gyártva must exist, or Element(...).Value
         ' throws.
-        For Each XElement In XmlDocument.Descendants("Carmonitor")
-            If XElement.HasElements Then
-                Dim gyartoUjItem As New ListViewItem(XElement.Element("Gyártó").Value + " " + XElement.Element("Típus").Value)
-                gyartoUjItem.SubItems.Add(XElement.Element("Szín").Value)
-                gyartoUjItem.SubItems.Add(XElement.Element("Gyártva").Value)
+        For Each alapadat In carmonitorDoc.Descendants("Carmonitor")
+            If alapadat.HasElements Then
+                Dim gyartoUjItem As New ListViewItem(alapadat.Element("Gyártó").Value + " " + alapadat.Element("Típus").Value)
+                gyartoUjItem.SubItems.Add(alapadat.Element("Szín").Value)
+                gyartoUjItem.SubItems.Add(alapadat.Element("Gyártva").Value)
 
                 ' Spacer row under the car header. All three cells hold a single space.
                 Dim ures As New ListViewItem(" ")
@@ -197,7 +197,7 @@ Public Class Tovabbi_Statisztika
                 End If
 
                 'Kötelező biztosítás
-                If XElement.Element("KötbiztFizetés").Value = "havi" Then
+                If alapadat.Element("KötbiztFizetés").Value = "havi" Then
                     ' Monthly payment. A KötbiztFizetés value other than havi, negyedéves, féléves
                     ' or éves adds no insurance rows. A missing KötbiztFizetés, Kötbizt or
                     ' KötbiztBónusz element throws, and nothing in this method catches it.
@@ -216,8 +216,8 @@ Public Class Tovabbi_Statisztika
                     ' with the warning icon; 15 or more shows it in pale green.
                     If hnap < "15" Then
                         Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                        kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                        kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                        kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                        kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                         Dim kotbtamarosanujitem As New ListViewItem("Befizetés esedékessége")
                         kotbtamarosanujitem.SubItems.Add(holnapiho.ToShortDateString)
@@ -240,8 +240,8 @@ Public Class Tovabbi_Statisztika
                     Else
 
                         Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                        kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                        kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                        kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                        kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                         Dim kotbtrendben As New ListViewItem("Befizetés esedékessége")
                         kotbtrendben.SubItems.Add(holnapiho.ToShortDateString)
@@ -262,7 +262,7 @@ Public Class Tovabbi_Statisztika
                     End If
                 End If
                 'NEGYEDÉVES BEFIZETÉSEK
-                If XElement.Element("KötbiztFizetés").Value = "negyedéves" Then
+                If alapadat.Element("KötbiztFizetés").Value = "negyedéves" Then
                     'Negyedéves (elso)
                     If DateTime.Today.Month < 4 Then
                         ' Quarterly payments fall on 1 April, 1 July, 1 October and 1 January. The
@@ -278,8 +278,8 @@ Public Class Tovabbi_Statisztika
 
                         If apr_ido < "15" Then
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                            kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                            kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                            kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                            kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                             Dim kotbtamarosanujitem As New ListViewItem("Befizetés esedékessége")
                             kotbtamarosanujitem.SubItems.Add(apr_elso.ToShortDateString)
@@ -298,8 +298,8 @@ Public Class Tovabbi_Statisztika
                             kotb_ures.Group = group
                         Else
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                            kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                            kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                            kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                            kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                             Dim kotbtrendben As New ListViewItem("Befizetés esedékessége")
                             kotbtrendben.SubItems.Add(apr_elso.ToShortDateString)
@@ -329,8 +329,8 @@ Public Class Tovabbi_Statisztika
 
                         If jul_ido < "15" Then
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                            kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                            kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                            kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                            kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                             Dim kotbtamarosanujitem As New ListViewItem("Befizetés esedékessége")
                             kotbtamarosanujitem.SubItems.Add(jul_masodik.ToShortDateString)
@@ -349,8 +349,8 @@ Public Class Tovabbi_Statisztika
                             kotb_ures.Group = group
                         Else
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                            kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                            kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                            kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                            kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                             Dim kotbtrendben As New ListViewItem("Befizetés esedékessége")
                             kotbtrendben.SubItems.Add(jul_masodik.ToShortDateString)
@@ -381,8 +381,8 @@ Public Class Tovabbi_Statisztika
                         If okt_ido < "15" Then
 
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                            kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                            kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                            kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                            kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                             Dim kotbtamarosanujitem As New ListViewItem("Befizetés esedékessége")
                             kotbtamarosanujitem.SubItems.Add(okt_harmadik.ToShortDateString)
@@ -403,8 +403,8 @@ Public Class Tovabbi_Statisztika
                         Else
 
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                            kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                            kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                            kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                            kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                             Dim kotbtrendben As New ListViewItem("Befizetés esedékessége")
                             kotbtrendben.SubItems.Add(okt_harmadik.ToShortDateString)
@@ -438,8 +438,8 @@ Public Class Tovabbi_Statisztika
 
                         If jan_ido < "15" Then
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                            kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                            kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                            kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                            kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                             Dim kotbtamarosanujitem As New ListViewItem("Befizetés esedékessége")
                             kotbtamarosanujitem.SubItems.Add(jan_negyedik.ToShortDateString)
@@ -460,8 +460,8 @@ Public Class Tovabbi_Statisztika
                         Else
 
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                            kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                            kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                            kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                            kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                             Dim kotbtrendben As New ListViewItem("Befizetés esedékessége")
                             kotbtrendben.SubItems.Add(jan_negyedik.ToShortDateString)
@@ -484,7 +484,7 @@ Public Class Tovabbi_Statisztika
                 End If
 
                 'FÉLÉVES
-                If XElement.Element("KötbiztFizetés").Value = "féléves" Then
+                If alapadat.Element("KötbiztFizetés").Value = "féléves" Then
 
                     ' Half-yearly payments fall on 1 July for January to June.
                     If DateTime.Today.Month < 7 Then
@@ -497,8 +497,8 @@ Public Class Tovabbi_Statisztika
                         If tavasz_ido < "15" Then
 
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                            kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                            kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                            kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                            kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                             Dim kotbtamarosanujitem As New ListViewItem("Befizetés esedékessége")
                             kotbtamarosanujitem.SubItems.Add(tavasz_negyedik.ToShortDateString)
@@ -517,8 +517,8 @@ Public Class Tovabbi_Statisztika
                             kotb_ures.Group = group
                         Else
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                            kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                            kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                            kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                            kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                             Dim kotbtrendben As New ListViewItem("Befizetés esedékessége")
                             kotbtrendben.SubItems.Add(tavasz_negyedik.ToShortDateString)
@@ -550,8 +550,8 @@ Public Class Tovabbi_Statisztika
 
                         If jan_ido < "15" Then
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                            kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                            kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                            kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                            kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                             Dim kotbtamarosanujitem As New ListViewItem("Befizetés esedékessége")
                             kotbtamarosanujitem.SubItems.Add(jan_negyedik.ToShortDateString)
@@ -572,8 +572,8 @@ Public Class Tovabbi_Statisztika
                         Else
 
                             Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                            kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                            kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                            kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                            kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                             Dim kotbtrendben As New ListViewItem("Befizetés esedékessége")
                             kotbtrendben.SubItems.Add(jan_negyedik.ToShortDateString)
@@ -597,7 +597,7 @@ Public Class Tovabbi_Statisztika
                 End If
 
                 'EGÉSZ ÉVES
-                If XElement.Element("KötbiztFizetés").Value = "éves" Then
+                If alapadat.Element("KötbiztFizetés").Value = "éves" Then
 
                     ' Yearly payments always fall on 1 January of the next year, so only from
                     ' mid-December do fewer than 15 days remain and the row turns gold.
@@ -609,8 +609,8 @@ Public Class Tovabbi_Statisztika
 
                     If jan_ido < "15" Then
                         Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                        kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                        kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                        kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                        kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                         Dim kotbtamarosanujitem As New ListViewItem("Befizetés esedékessége")
                         kotbtamarosanujitem.SubItems.Add(jan_elso.ToShortDateString)
@@ -631,8 +631,8 @@ Public Class Tovabbi_Statisztika
                     Else
 
                         Dim kottrendben As New ListViewItem("Kötelező biztosítás")
-                        kottrendben.SubItems.Add(XElement.Element("Kötbizt").Value)
-                        kottrendben.SubItems.Add("Bónusz: " & XElement.Element("KötbiztBónusz").Value)
+                        kottrendben.SubItems.Add(alapadat.Element("Kötbizt").Value)
+                        kottrendben.SubItems.Add("Bónusz: " & alapadat.Element("KötbiztBónusz").Value)
 
                         Dim kotbtrendben As New ListViewItem("Befizetés esedékessége")
                         kotbtrendben.SubItems.Add(jan_elso.ToShortDateString)
@@ -667,7 +667,7 @@ Public Class Tovabbi_Statisztika
 
                 'Üzemanyag típusok "dinamikus" lekérdezése az ellenőrző nézetből
                 'Autógázosnál
-                If XElement.Element("Hajtóanyag").Value = "Autógáz" Then
+                If alapadat.Element("Hajtóanyag").Value = "Autógáz" Then
 
                     'Tankolások száma
                     Try

@@ -55,12 +55,12 @@ Public Class DataGrid
                 BS.Filter = Nothing
             End If
 
-            Dim Path As String
-            Path = Application.StartupPath & "\" & Form1.ComboBox1.SelectedItem & "\alapadatok.xml"
+            Dim xmlPath As String
+            xmlPath = Application.StartupPath & "\" & Form1.ComboBox1.SelectedItem & "\alapadatok.xml"
 
             ' Unlike the fuel files, this file is not checked for first. If it is missing, Load
             ' throws and the remaining vehicles are not listed.
-            Dim Xdoc As XDocument = XDocument.Load(Path)
+            Dim Xdoc As XDocument = XDocument.Load(xmlPath)
 
             For Each q In Xdoc.Descendants("Carmonitor")
                 If q.HasElements Then

@@ -364,8 +364,8 @@ Public Class Gyors
     Private Sub Gyors_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' Closing opens and shows a new Form1 instance, not the default Form1 instance that the
         ' load code reads and steps through.
-        Dim Form As New Form1
-        Form.Show()
-        Form.WindowState = FormWindowState.Normal
+        Dim f1 As New Form1
+        f1.Show()
+        f1.WindowState = FormWindowState.Normal
     End Sub
 End Class

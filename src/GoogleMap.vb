@@ -254,7 +254,7 @@ Public Class GoogleMap
         If System.IO.File.Exists(filePath) Then
             Try
                 ' Ellenõrzés: INI fájl felhasználói beállítása ki/bekapcsolva --
-                If ReadINI(Application.StartupPath & "\Beallitasok.ini", "CMsettings", "set03") = "1" Then ' INI: ki (0), be (1)
+                If ReadINI(filePath, "CMsettings", "set03") = "1" Then ' INI: ki (0), be (1)
                     ToolTip1.SetToolTip(GroupBox2, "Több cél megadásához a célállomásokat válaszd el pontosvessző karakterrel!" & vbCrLf & "Példa:" & vbCrLf & "Szolnok Kossuth utca 1;Debrecen Petőfi utca 2;Baja Fő utca 3")
                     ToolTip1.SetToolTip(txtHova, "Több cél megadásához a célállomásokat válaszd el pontosvessző karakterrel!" & vbCrLf & "Példa:" & vbCrLf & "Szolnok Kossuth utca 1;Debrecen Petőfi utca 2;Baja Fő utca 3")
                 End If

@@ -66,8 +66,7 @@ Public Class Grafikon
 
       Try
 
-        Dim strFile As String = Application.StartupPath + "\" + Form1.ComboBox1.Text + "\" + "grafikon_t.xml"
-        Dim fs As FileStream = New FileStream(strFile, FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite)
+        Dim fs As FileStream = New FileStream(grafikon_t, FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite)
         Dim sw As New System.IO.StreamWriter(fs, System.Text.Encoding.Unicode)
         Dim sr As New System.IO.StreamReader(fs)
         Dim strContent As String = sr.ReadToEnd()
@@ -101,8 +100,7 @@ Public Class Grafikon
 
       Try
 
-        Dim strFile As String = Application.StartupPath + "\" + Form1.ComboBox1.Text + "\" + "grafikon_sz.xml"
-        Dim fs As FileStream = New FileStream(strFile, FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite)
+        Dim fs As FileStream = New FileStream(grafikon_sz, FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite)
         Dim sw As New System.IO.StreamWriter(fs, System.Text.Encoding.Unicode)
         Dim sr As New System.IO.StreamReader(fs)
         Dim strContent As String = sr.ReadToEnd()
@@ -134,8 +132,7 @@ Public Class Grafikon
 
       Try
 
-        Dim strFile As String = Application.StartupPath + "\" + Form1.ComboBox1.Text + "\" + "grafikon_g.xml"
-        Dim fs As FileStream = New FileStream(strFile, FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite)
+        Dim fs As FileStream = New FileStream(grafikon_g, FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite)
         Dim sw As New System.IO.StreamWriter(fs, System.Text.Encoding.Unicode)
         Dim sr As New System.IO.StreamReader(fs)
         Dim strContent As String = sr.ReadToEnd()
